@@ -311,7 +311,7 @@ Public Class CLSdbSQLite
                 Try
                     ' This must run after every table is filled, because the connection string
                     ' built above carries no password.
-                    conn.ChangePassword("<SQLITE_PASSWORD>")
+                    conn.ChangePassword("SOLVEVIK_Catalogue_2026")
                     tmp_Return = True
                 Catch ex As Exception
 

@@ -190,7 +190,7 @@ Public Class CLSopenAllObjects
 
         ' cls_FolderDB must be set before this call, because the database file is looked up
         ' directly in that folder.
-        CONSQLite = "Data Source=" & cls_FolderDB & "\SOLVEVIK_DB.db; Version=3; Password = YOUR_DB_PASSWORD"
+        CONSQLite = "Data Source=" & cls_FolderDB & "\SOLVEVIK_DB.db; Version=3; Password = SOLVEVIK_Catalogue_2026"
         Dim cls_connection As CLSconnection = New CLSconnection
 
         If cls_connection.SQLite_ControlConnection() = False Then
@@ -851,7 +851,7 @@ Public Class CLSopenAllObjects
 
     Public ReadOnly Property Get_ProgramDictionaryErrors
         Get
-            Return cls_ProgramDictionaryErrors
+            Return Dictionary_Error
         End Get
     End Property
 

@@ -82,4 +82,52 @@ Partial Public Class FRMcurve
 
 #End Region
 
+#Region "SETS"
+    Public WriteOnly Property Set_get_Dictionary_Int16_Value As Dictionary(Of String, Short)
+        Set(ByVal value As Dictionary(Of String, Short))
+            Dictionary_Int16 = value
+        End Set
+    End Property
+    Public WriteOnly Property Set_get_Dictionary_String_Value As Dictionary(Of String, String)
+        Set(ByVal value As Dictionary(Of String, String))
+            Dictionary_String = value
+        End Set
+    End Property
+    Public WriteOnly Property Set_get_Dictionary_Decimal_Value As Dictionary(Of String, Decimal)
+        Set(ByVal value As Dictionary(Of String, Decimal))
+            Dictionary_Decimal = value
+        End Set
+    End Property
+    Public WriteOnly Property Set_get_Dictionary_Double_Value As Dictionary(Of String, Double)
+        Set(ByVal value As Dictionary(Of String, Double))
+            Dictionary_Double = value
+        End Set
+    End Property
+    Public WriteOnly Property Set_FanDesc As String
+        Set(ByVal value As String)
+            Frm_FanDesc = value
+        End Set
+    End Property
+    Public WriteOnly Property Set_Observation As String
+        Set(ByVal value As String)
+            TbObservation.Text = value
+        End Set
+    End Property
+    Public WriteOnly Property Set_Fixo As Boolean
+        Set(ByVal value As Boolean)
+            Frm_Fixo = value
+        End Set
+    End Property
+    Public WriteOnly Property Set_DGVrow As DataRow
+        Set(ByVal value As DataRow)
+            Frm_DGVrow = value
+        End Set
+    End Property
+    Public WriteOnly Property Set_TableDGVsoundPower As DataTable
+        Set(ByVal value As DataTable)
+            tmp_TableDGVsoundPower = value
+        End Set
+    End Property
+#End Region
+
 End Class

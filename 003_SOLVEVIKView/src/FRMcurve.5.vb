@@ -372,7 +372,7 @@ Partial Public Class FRMcurve
         ' Layout is suspended while the form is printed and resumed afterwards.
         SuspendLayout()
         With New SOLVEVIK.Module.CLSformPrinting(Me, 7)
-            .Cls_Orientation = SOLVEVIK.Module.CLSformPrinting.OrientationENum.portrai
+            .Cls_Orientation = SOLVEVIK.Module.CLSformPrinting.OrientationENum.Portrait
             .Cls_PrintType = 3
             .Cls_PrinterName = CBprinters.Text
             .Cls_xform = 50

@@ -73,7 +73,7 @@ Public Class FRMexportCurve
     ''' Shared by the three numeric text boxes. A True result suppresses the keystroke.
     ''' </summary>
     Private Sub TBintIgualUp0_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles TBrotation.KeyPress, TBNANG.KeyPress, TBpoint.KeyPress
-        e.Handled = ControlValueIntHigual(e, sender.Text.ToString(), 0)
+        e.Handled = SOLVEVIK.[Module].STRvalControlNumeric.ControlValueIntHigual(e, sender.Text.ToString(), 0)
     End Sub
 
     Private Sub CB_Click(sender As Object, e As System.EventArgs)

@@ -4,12 +4,6 @@ Imports SOLVEVIK.Values
 Partial Public Class FRMselection
     Inherits System.Windows.Forms.Form
 
-    Private Property frm_Flow As Double
-    Private Property frm_Pressure As Double
-    Private Property frm_Yes As String
-    Private Property frm_No As String
-    Private Property frm_YesMenu As String
-    Private Property frm_NoMenu As String
 
 #Region "CLEAR ALL"
 

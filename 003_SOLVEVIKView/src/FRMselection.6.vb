@@ -80,7 +80,7 @@ Partial Public Class FRMselection
         Dim bln_result As Boolean = True ''<> campo rejeção 
         ' bln_result stays True only when no value is above zero, i.e. all are zero or negative,
         ' or the dictionary is empty.
-        For Each val In Dictionary_Decimal
+        For Each val As KeyValuePair(Of String, Decimal) In Dictionary_Decimal
             If val.Value > 0 Then
                 bln_result = False
                 Exit For

@@ -7,7 +7,6 @@ Partial Public Class FRMselection
     Inherits System.Windows.Forms.Form
 
 #Region "VARIABLES"
-    Private Dictionary_String As Dictionary(Of String, String)
 #End Region
 
 #Region "TOOLS/PROGRESS"
@@ -48,7 +47,6 @@ Partial Public Class FRMselection
         TslProgress.Visible = False
     End Sub
 
-    Private frm_MaxValue As Int16
     Private Sub InitializeTableProgress(ByVal tmp_MaxValue As Int16)
         frm_MaxValue = tmp_MaxValue
     End Sub
@@ -216,8 +214,6 @@ Partial Public Class FRMselection
 #End Region
 
 #Region "SETS AND GETS"
-    Private frm_Flow, frm_Pressure As Double
-    Private frm_DLL As Boolean
     Public WriteOnly Property Set_Flow As Double
         Set(ByVal value As Double)
             frm_Flow = value

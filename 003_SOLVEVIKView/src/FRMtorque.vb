@@ -291,7 +291,7 @@ Public Class FRMtorque
                     TBPD2Vent.KeyPress,
                     TBconjPart.KeyPress
         ' A True result sets Handled, which drops the keystroke.
-        e.Handled = ControlValueDouble(e, sender.Text.ToString)
+        e.Handled = SOLVEVIK.[Module].STRvalControlNumeric.ControlValueDouble(e, sender.Text.ToString)
     End Sub
     Private Sub TB_Enter(sender As Object, e As EventArgs) Handles TBptInstKw.Enter,
                                                                 TBptAbsKw.Enter,
