@@ -76,7 +76,7 @@ Public Class FRMexportCurve
         e.Handled = SOLVEVIK.[Module].STRvalControlNumeric.ControlValueIntHigual(e, sender.Text.ToString(), 0)
     End Sub
 
-    Private Sub CB_Click(sender As Object, e As System.EventArgs)
+    Private Sub CB_Click(sender As Object, e As System.EventArgs) Handles CBfanType.SelectionChangeCommitted
         Call InitializeSerieLine()
     End Sub
 
@@ -389,7 +389,7 @@ Public Class FRMexportCurve
             Dim drnew As DataRow
             ' The table only gives the row its columns; the row is never added to it.
             With New DataTable
-                .Columns.Add("NJOB", Type.GetType("System.Int32"))
+                .Columns.Add("NJOBcalc", Type.GetType("System.Int32"))
                 .Columns.Add("CHARS", Type.GetType("System.String"))
                 .Columns.Add("POTMOT", Type.GetType("System.Double"))
                 .Columns.Add("hz", Type.GetType("System.Int16"))
@@ -397,7 +397,7 @@ Public Class FRMexportCurve
                 drnew = .NewRow
             End With
 
-            drnew.Item("NJOB") = Convert.ToInt16(Split(CBserieLine.SelectedValue, "|")(1))
+            drnew.Item("NJOBcalc") = Convert.ToInt16(Split(CBserieLine.SelectedValue, "|")(1))
             drnew.Item("CHARS") = CBsize.Text
             drnew.Item("POTMOT") = Convert.ToDouble(CBpower.SelectedValue)
             drnew.Item("hz") = hz

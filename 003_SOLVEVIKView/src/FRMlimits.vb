@@ -20,7 +20,7 @@ Public Class FRMlimits
         For Each CTRL_ In Me.Controls
             ' Me.Controls holds only the group box and the two buttons, not the group box's
             ' children.
-            ObjectLookUp.ControlReturn(CTRL_, Variables.Language, "FRMlimit", "", 0, "", False)
+            ObjectLookUp.ControlReturn(CTRL_, Variables.Language, Me.Name, "", 0, "", False)
         Next CTRL_
 
         ' Добавьте все инициализирующие действия после вызова InitializeComponent().

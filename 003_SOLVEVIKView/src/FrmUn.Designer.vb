@@ -210,7 +210,7 @@ Partial Class FrmUn
         Me.GBpower.Size = New System.Drawing.Size(114, 367)
         Me.GBpower.TabIndex = 1005
         Me.GBpower.TabStop = False
-        Me.GBpower.Tag = "6"
+        Me.GBpower.Tag = "18"
         Me.GBpower.Text = "GBpower"
         '
         'FrmUn

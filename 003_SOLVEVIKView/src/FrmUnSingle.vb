@@ -51,13 +51,12 @@ Public Class FrmUnSingle
                         Select Case Cls_Tag
                             ' Each case converts Cls_Valor twice, first with the quantity's own id
                             ' as both ids, then into this row's unit, and rounds to 4 decimals.
-                            ' Case 6 uses id 18, not 6.
                             Case 1 : Val_Value = Math.Round(AtmPress(Convert.ToDouble(AtmPress(Cls_Valor, 1, 1, Nothing, Cls_FormName, Nothing)), 1, row("IdUn"), SelectedUn, Nothing, Nothing), 4).ToString()
                             Case 2 : Val_Value = Math.Round(Flow(Convert.ToDouble(Flow(Cls_Valor, 2, 2, Nothing, Cls_FormName, Nothing)), 2, row("IdUn"), SelectedUn, Nothing, Nothing), 4).ToString()
                             Case 3 : Val_Value = Math.Round(Temperature(Convert.ToDouble(Temperature(Cls_Valor, 3, 3, Nothing, Cls_FormName, Nothing)), 3, row("IdUn"), SelectedUn, Nothing, Nothing), 4).ToString()
                             Case 4 : Val_Value = Math.Round(Pressure(Convert.ToDouble(Pressure(Cls_Valor, 4, 4, Nothing, Cls_FormName, Nothing)), 4, row("IdUn"), SelectedUn, Nothing, Nothing), 4).ToString()
                             Case 5 : Val_Value = Math.Round(Altitude(Convert.ToDouble(Altitude(Cls_Valor, 5, 5, Nothing, Cls_FormName, Nothing)), 5, row("IdUn"), SelectedUn, Nothing, Nothing), 4).ToString()
-                            Case 6 : Val_Value = Math.Round(Power(Convert.ToDouble(Power(Cls_Valor, 18, 18, Nothing, Cls_FormName, Nothing)), 18, row("IdUn"), SelectedUn, Nothing, Nothing), 4).ToString()
+                            Case 18 : Val_Value = Math.Round(Power(Convert.ToDouble(Power(Cls_Valor, 18, 18, Nothing, Cls_FormName, Nothing)), 18, row("IdUn"), SelectedUn, Nothing, Nothing), 4).ToString()
                         End Select
                     Catch ex As Exception
                     End Try

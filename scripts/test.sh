@@ -1,0 +1,6 @@
+#!/usr/bin/env bash
+# Builds the solution and runs the tests under Mono in a virtual display.
+set -euo pipefail
+cd "$(dirname "$0")/.."
+dotnet build SOLVEVIK.sln -nologo -v q
+xvfb-run -a dotnet test SOLVEVIK.sln --no-build -nologo
