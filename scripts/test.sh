@@ -3,4 +3,5 @@
 set -euo pipefail
 cd "$(dirname "$0")/.."
 dotnet build SOLVEVIK.sln -nologo -v q
-xvfb-run -a dotnet test SOLVEVIK.sln --no-build -nologo
+LD_LIBRARY_PATH="$PWD/tests/SOLVEVIK.Tests/bin/Debug${LD_LIBRARY_PATH:+:$LD_LIBRARY_PATH}" \
+    xvfb-run -a dotnet test SOLVEVIK.sln --no-build -nologo
