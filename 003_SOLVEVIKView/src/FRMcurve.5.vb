@@ -130,6 +130,14 @@ Partial Public Class FRMcurve
             TBinfo_rwa.Text = Math.Round(clsNoise.CalculateRWA(tmp_TableDGVattenuationScale.Rows(0).Item("rweFONTE"), tmp_TableDGVattenuationScale.Rows(0).Item("rwe"), 1, tmp_TableDGVsoundPower.Rows(0).Item("CalcAtenRuido"), tmp_TableDGVsoundPower.Rows(0)), 1)
         End If
     End Sub
+    ''' <summary>
+    ''' No attenuator screen exists: the button switches the blanket (manta) attenuation that the
+    ''' noise code computes, as its check box does.
+    ''' </summary>
+    Private Sub BTaten_Click(sender As Object, e As EventArgs) Handles BTaten.Click
+        CBOXmanta.Checked = Not CBOXmanta.Checked
+        CBOXmanta_Click(CBOXmanta, e)
+    End Sub
     Private Sub CBmanta_SelectionChangeCommitted(sender As Object, e As EventArgs) Handles CBmanta.SelectionChangeCommitted
         'Clean the table tmp_TableDGVattenuationDistance
         If Not IsNothing(tmp_TableDGVattenuationDistance) Then
@@ -360,6 +368,55 @@ Partial Public Class FRMcurve
         ' The box is emptied and refocused so the next distance can be typed at once.
         TBattenuationDistance.Text = Nothing
         TBattenuationDistance.Focus()
+    End Sub
+#End Region
+#Region "Units and crosshair"
+    ''' <summary>Chooses the unit of the label's quantity, then shows the form again in it.</summary>
+    Private Sub LB_DoubleClick(sender As Object, e As EventArgs) Handles LBinfo_HSST.DoubleClick, LBinfo_HT.DoubleClick, LBinfo_HTST.DoubleClick, LBinfo_PABSE.DoubleClick, LBinfo_PABST.DoubleClick,
+        LBinfo_R2.DoubleClick, LBinfo_REND.DoubleClick, LBinfo_REND_sel.DoubleClick, LBinfo_Ro.DoubleClick, LBinfo_VD.DoubleClick,
+        LBinfo_VP.DoubleClick, LBinfo_h_sel.DoubleClick, LBinfo_hs.DoubleClick, LBinfo_pb.DoubleClick, LBinfo_q.DoubleClick,
+        LBinfo_q_sel.DoubleClick, LBinfo_rwa.DoubleClick, LBinfo_t.DoubleClick, LBunit_HSST.DoubleClick, LBunit_HT.DoubleClick,
+        LBunit_HTST.DoubleClick, LBunit_PABSE.DoubleClick, LBunit_PABST.DoubleClick, LBunit_R2.DoubleClick, LBunit_REND.DoubleClick,
+        LBunit_Ro.DoubleClick, LBunit_VD.DoubleClick, LBunit_VP.DoubleClick, LBunit_hs.DoubleClick, LBunit_pb.DoubleClick,
+        LBunit_q.DoubleClick, LBunit_rwa.DoubleClick, LBunit_t.DoubleClick
+        Try
+            Dim FRM_un As New FrmUnSingle(Me.Name, sender.Tag, True, 0)
+            If FRM_un.ShowDialog() = DialogResult.OK Then
+                FillText(False)
+                FRMcurve_Load(Nothing, Nothing)
+            End If
+        Catch ex As Exception
+
+        End Try
+    End Sub
+
+    ''' <summary>Shows the box's value in every unit of its quantity.</summary>
+    Private Sub TB_DoubleClick(sender As Object, e As EventArgs) Handles TBinfo_HSST.DoubleClick, TBinfo_HT.DoubleClick, TBinfo_HTST.DoubleClick, TBinfo_PABSE.DoubleClick, TBinfo_PABST.DoubleClick,
+        TBinfo_R2.DoubleClick, TBinfo_REND.DoubleClick, TBinfo_REND_sel.DoubleClick, TBinfo_Ro.DoubleClick, TBinfo_VD.DoubleClick,
+        TBinfo_VP.DoubleClick, TBinfo_h_sel.DoubleClick, TBinfo_hs.DoubleClick, TBinfo_pb.DoubleClick, TBinfo_q.DoubleClick,
+        TBinfo_q_sel.DoubleClick, TBinfo_rwa.DoubleClick, TBinfo_t.DoubleClick
+        Try
+            Dim FRM_un As New FrmUnSingle(Me.Name, sender.Tag, False, Convert.ToDouble(sender.Text))
+            FRM_un.ShowDialog()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+
+    ''' <summary>The clear button, or unticking the lock, removes the crosshair and frees the cursor.</summary>
+    Private Sub BTclearSerie_Click(sender As Object, e As EventArgs) Handles BTclearSerie.Click, CBxFixed.Click
+        If sender Is CBxFixed AndAlso CBxFixed.Checked Then Exit Sub
+        CBxFixed.Checked = False
+        For index = CurveChart.Series.Count - 1 To 0 Step -1
+            If CurveChart.Series(index).Name = tmp_TemporarySeriesX OrElse CurveChart.Series(index).Name = tmp_TemporarySeriesY Then
+                CurveChart.Series.RemoveAt(index)
+            End If
+        Next
+    End Sub
+
+    ''' <summary>The result grids are read only: a click leaves no cell selected, as after binding.</summary>
+    Private Sub DGV_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles DGVattenuationScale.CellClick, DGVsoundPower.CellClick
+        sender.ClearSelection()
     End Sub
 #End Region
 #Region "Print"
