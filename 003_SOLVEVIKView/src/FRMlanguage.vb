@@ -176,6 +176,7 @@ Partial Public Class FRMlanguage
     Public WriteOnly Property Set_LanguageType() As String
         Set(value As String)
             Cls_LanguageType = value
+            GetLanguageChoice()
         End Set
     End Property
 #End Region
