@@ -194,7 +194,7 @@ ORDER BY F4.DiametroRef"
             Case Is = "SQLITE"
 
                 tmp_SQLitecommand.CommandText = "
-SELECT F1.NJOBcalc, F2.NANG, F1.NJOBruido, F3.Tamanho, F5.LI AS L, F5.S, F1.CalcTamHelice, F7.VDD, F6.X, F8.DiametroRotor,
+SELECT F1.NJOBcalc, F2.NANG, F1.NJOBruido, F3.Tamanho, F5.LI AS L, F5.S, F1.CalcTamHelice, F7.VDD, F6.X, F8.DiametroRotor AS DH,
 	IFNULL(CASE WHEN F3.RPM = 1 THEN L1.LimitValue ELSE (60000 * L1.LimitValue) / (F8.DiametroRotor * @PI) END, 0) AS RPMmax
 FROM BRlst_T_Modelo AS F1
     INNER JOIN BREasyVent_T_ModeloNANG AS F2
@@ -322,10 +322,10 @@ ORDER BY F3.Orden ASC, F2.RPM ASC"
             Case Is = "SQLITE"
 
                 tmp_SQLitecommand.CommandText = "
-SELECT F1.NJOBcalc, F1.FatorR2, F1.FatorPABST, F1.FatorPABSE, ISNULL(F1.Linha,'') AS Linha, F2.Tamanho, F2.RPM AS RPMref, F2.Hz, F2.Ref, F2.S, F2.LS, F2.LI, F2.C12, F2.C21,
+SELECT F1.NJOBcalc, F1.FatorR2, F1.FatorPABST, F1.FatorPABSE, IFNULL(F1.Linha,'') AS Linha, F2.Tamanho, F2.RPM AS RPMref, F2.Hz, F2.Ref, F2.S, F2.LS, F2.LI, F2.C12, F2.C21,
 	F2.A0, F2.A1, F2.A2, F2.A3, F2.A4, F2.A5, F2.B0, F2.B1, F2.B2, F2.B3, F2.E14, F2.C22, F2.QMAXI, F1.QtVentil, F1.CalcTamHelice, F5.DiamExtHelice,
-	ISNULL(CASE WHEN F4.LimiteRPMmaxVP = 0 THEN F4.LimiteRPMmax ELSE (60000 * F4.LimiteRPMmax) / (F5.DiamExtHelice * @PI) END,0) AS RPMmaxVent, F3.DiametroRef / 1000 AS VDD,
-	ISNULL(CASE WHEN F2.RPM = 1 THEN F7.LimitValue ELSE (60000 * F7.LimitValue) / (F5.DiamExtHelice * @PI) END, 0) AS RPMmax, F5.AnguloPa, F5.NumeroPas, F5.Tipo, F2.IDauto,
+	IFNULL(CASE WHEN F4.LimiteRPMmaxVP = 0 THEN F4.LimiteRPMmax ELSE (60000 * F4.LimiteRPMmax) / (F5.DiamExtHelice * @PI) END,0) AS RPMmaxVent, CAST(F3.DiametroRef AS FLOAT) / 1000 AS VDD,
+	IFNULL(CASE WHEN F2.RPM = 1 THEN F7.LimitValue ELSE (60000 * F7.LimitValue) / (F5.DiamExtHelice * @PI) END, 0) AS RPMmax, F5.AnguloPa, F5.NumeroPas, F5.Tipo, F2.IDauto,
     CASE WHEN F2.IDauto = @IDauto THEN @rpm ELSE F2.RPM END AS RPM
 FROM BRlst_T_Modelo AS F1
 	INNER JOIN BREasyVent_T_Curva_AFRW AS F2

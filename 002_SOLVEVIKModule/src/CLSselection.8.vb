@@ -330,10 +330,9 @@ Partial Public Class CLSselection
 
                 lo_dtData = SelReaderSQL.SelDataTable(tmp_SQLcommand)
             Case "SQLITE"
-                ' This result has only three columns; NJOBnum is returned by the SQL Server query
-                ' only.
+                ' Same four columns as the SQL Server query, NJOBnum included.
                 tmp_SQLitecommand.CommandText = vbCrLf &
-                    "SELECT DISTINCT F1.SerieLinha,F1.NJOB || '|' || F1.TipoCalculo AS NJOB,F1.NJOB || '|' || F1.NJOBcalc || '|' || F1.TipoCalculo AS NJOBinfo" & vbCrLf &
+                    "SELECT DISTINCT F1.SerieLinha,F1.NJOB || '|' || F1.TipoCalculo AS NJOB,F1.NJOB || '|' || F1.NJOBcalc || '|' || F1.TipoCalculo AS NJOBinfo,F1.NJOB AS NJOBnum" & vbCrLf &
                     "FROM (" & vbTab & "SELECT NJOB, NJOBcalc, SerieLinha, TipoCalculo, FanType" & vbCrLf &
                     vbTab & vbTab & "FROM BRlst_T_Modelo) AS F1" & vbCrLf &
                     "    INNER JOIN BRlst_T_ModeloTamanho AS F2" & vbCrLf &
