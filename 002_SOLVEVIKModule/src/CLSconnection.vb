@@ -207,7 +207,7 @@ VALUES (@UserName, @NomeVar, @ValorVar)"
                     Case "Language reports"
                         Variables.LanguageReports = Trim(Split(line, "[:::]")(1))
                     Case "SQLite connection string"
-                        Variables.CONSQLite = Trim(Split(line, "[:::]")(1)) & "Password = SOLVEVIK_Catalogue_2026"
+                        Variables.CONSQLite = Trim(Split(line, "[:::]")(1)) & ";Password = SOLVEVIK_Catalogue_2026"
                     Case "SQLite use default connection"
                         Variables.CONSQLiteUseDefaultConnection = Trim(Split(line, "[:::]")(1))
                     Case "Default color"

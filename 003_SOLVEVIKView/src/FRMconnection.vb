@@ -83,7 +83,7 @@ Public Class FRMconnection
         ' When checked, the box content is ignored and the fixed path is saved.
         If CbDefaultConnection.Checked Then
             If tmp_conec.ChangeTXT(New Dictionary(Of String, String) From {{"SQLite connection string", "Data Source=C:\Program Files\Example Software\Vortex 4.0 installer\SOLVEVIK_DB.db; Version=3;"}}) Then
-                Values.Variables.CONSQLite = "Data Source=C:\Program Files\Example Software\Vortex 4.0 installer\SOLVEVIK_DB.db; Version=3;"
+                Values.Variables.CONSQLite = "Data Source=C:\Program Files\Example Software\Vortex 4.0 installer\SOLVEVIK_DB.db; Version=3;;Password = SOLVEVIK_Catalogue_2026"
             End If
             tmp_conec.ChangeTXT(New Dictionary(Of String, String) From {{"SQLite use default connection", "1"}})
             Values.Variables.CONSQLiteUseDefaultConnection = True
@@ -91,7 +91,7 @@ Public Class FRMconnection
             ' A blank box is stored as Nothing. The in-memory value changes only when the file
             ' write reports success.
             If tmp_conec.ChangeTXT(New Dictionary(Of String, String) From {{"SQLite connection string", IIf(String.IsNullOrWhiteSpace(TBSQLITEconnection.Text), Nothing, TBSQLITEconnection.Text)}}) Then
-                Values.Variables.CONSQLite = IIf(String.IsNullOrWhiteSpace(TBSQLITEconnection.Text), Nothing, TBSQLITEconnection.Text)
+                Values.Variables.CONSQLite = IIf(String.IsNullOrWhiteSpace(TBSQLITEconnection.Text), Nothing, TBSQLITEconnection.Text & ";Password = SOLVEVIK_Catalogue_2026")
             End If
             ' This write's result is not checked, so the flag below is set even if the write
             ' fails.

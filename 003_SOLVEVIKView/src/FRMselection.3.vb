@@ -173,7 +173,7 @@ Partial Public Class FRMselection
 
         ' Pressure is written before density is recalculated, so CalculateRo reads the new
         ' pressure rather than the stale one.
-        TB_pb.Text = Math.Round(tmp_ClassFRM.CalculatePb(GlobalVariables.Altitude(TB_H.Text, 5, 5, Nothing, Me.Name, Nothing)), 1)
+        TB_pb.Text = Math.Round(GlobalVariables.AtmPress(tmp_ClassFRM.CalculatePb(GlobalVariables.Altitude(TB_H.Text, 5, 5, Nothing, Me.Name, Nothing)), 1, 1, Nothing, Nothing, Me.Name), 1)
         TB_Ro.Text = tmp_ClassFRM.CalculateRo(GlobalVariables.AtmPress(TB_pb.Text, 1, 1, Nothing, Me.Name, Nothing), _
                                               GlobalVariables.Temperature(TB_t.Text, 3, 3, Nothing, Me.Name, Nothing), _
                                               Convert.ToDecimal(TB_R.Text))

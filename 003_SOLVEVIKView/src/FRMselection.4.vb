@@ -217,16 +217,16 @@ Partial Public Class FRMselection
             End If
 
             ' An empty cell is converted as "0", so the pressure shows 0 instead of failing.
-            TBinfo_hs.Text = Math.Round(Pressure(CStr(IIf(IsDBNull(DGVresult.CurrentRow.Cells("hs").Value), 0, DGVresult.CurrentRow.Cells("hs").Value)), 4, 4, Nothing, Me.Name, Nothing), 1)
-            TBinfo_HT.Text = Math.Round(Pressure(CStr(IIf(IsDBNull(DGVresult.CurrentRow.Cells("HT").Value), 0, DGVresult.CurrentRow.Cells("HT").Value)), 4, 4, Nothing, Me.Name, Nothing), 1)
-            TBinfo_HTST.Text = Math.Round(Pressure(CStr(IIf(IsDBNull(DGVresult.CurrentRow.Cells("HTST").Value), 0, DGVresult.CurrentRow.Cells("HTST").Value)), 4, 4, Nothing, Me.Name, Nothing), 1)
-            TBinfo_HSST.Text = Math.Round(Pressure(CStr(IIf(IsDBNull(DGVresult.CurrentRow.Cells("HSST").Value), 0, DGVresult.CurrentRow.Cells("HSST").Value)), 4, 4, Nothing, Me.Name, Nothing), 1)
+            TBinfo_hs.Text = Math.Round(Pressure(CStr(IIf(IsDBNull(DGVresult.CurrentRow.Cells("hs").Value), 0, DGVresult.CurrentRow.Cells("hs").Value)), 4, 4, Nothing, Nothing, Me.Name), 1)
+            TBinfo_HT.Text = Math.Round(Pressure(CStr(IIf(IsDBNull(DGVresult.CurrentRow.Cells("HT").Value), 0, DGVresult.CurrentRow.Cells("HT").Value)), 4, 4, Nothing, Nothing, Me.Name), 1)
+            TBinfo_HTST.Text = Math.Round(Pressure(CStr(IIf(IsDBNull(DGVresult.CurrentRow.Cells("HTST").Value), 0, DGVresult.CurrentRow.Cells("HTST").Value)), 4, 4, Nothing, Nothing, Me.Name), 1)
+            TBinfo_HSST.Text = Math.Round(Pressure(CStr(IIf(IsDBNull(DGVresult.CurrentRow.Cells("HSST").Value), 0, DGVresult.CurrentRow.Cells("HSST").Value)), 4, 4, Nothing, Nothing, Me.Name), 1)
             TBinfo_VD.Text = Math.Round(IIf(IsDBNull(DGVresult.CurrentRow.Cells("VD").Value), 0, DGVresult.CurrentRow.Cells("VD").Value), 2)
             ' Shown as a percentage, like the REND value in Dictionary_Decimal.
             TBinfo_REND.Text = Math.Round(IIf(IsDBNull(DGVresult.CurrentRow.Cells("REND").Value), 0, DGVresult.CurrentRow.Cells("REND").Value) * 100, 2)
             TBinfo_R2.Text = Math.Round(IIf(IsDBNull(DGVresult.CurrentRow.Cells("R2").Value), 0, DGVresult.CurrentRow.Cells("R2").Value), 0)
-            TBinfo_PABST.Text = Math.Round(Power(CStr(IIf(IsDBNull(DGVresult.CurrentRow.Cells("PABST").Value), 0, DGVresult.CurrentRow.Cells("PABST").Value)), 18, 18, Nothing, Me.Name, Nothing), 2)
-            TBinfo_PABSE.Text = Math.Round(Power(CStr(IIf(IsDBNull(DGVresult.CurrentRow.Cells("PABSE").Value), 0, DGVresult.CurrentRow.Cells("PABSE").Value)), 18, 18, Nothing, Me.Name, Nothing), 2)
+            TBinfo_PABST.Text = Math.Round(Power(CStr(IIf(IsDBNull(DGVresult.CurrentRow.Cells("PABST").Value), 0, DGVresult.CurrentRow.Cells("PABST").Value)), 18, 18, Nothing, Nothing, Me.Name), 2)
+            TBinfo_PABSE.Text = Math.Round(Power(CStr(IIf(IsDBNull(DGVresult.CurrentRow.Cells("PABSE").Value), 0, DGVresult.CurrentRow.Cells("PABSE").Value)), 18, 18, Nothing, Nothing, Me.Name), 2)
             TBinfo_VP.Text = Math.Round(IIf(IsDBNull(DGVresult.CurrentRow.Cells("VP").Value), 0, DGVresult.CurrentRow.Cells("VP").Value), 2)
             TBinfo_rwa.Text = Math.Round(IIf(IsDBNull(DGVresult.CurrentRow.Cells("rwa").Value), 0, DGVresult.CurrentRow.Cells("rwa").Value), 0)
 

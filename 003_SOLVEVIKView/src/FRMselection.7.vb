@@ -346,6 +346,7 @@ Partial Public Class FRMselection
         Dim FRM_lang As New FRMlanguage
         FRM_lang.Set_LanguageType = sender.Tag
         FRM_lang.ShowDialog()
+        Me.RefreshForm()
     End Sub
 
     Private Sub TSMun_Click(sender As System.Object, e As System.EventArgs) Handles TSMfrmSelection.Click, TSMfrmCurve.Click
