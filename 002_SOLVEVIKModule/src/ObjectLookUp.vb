@@ -116,12 +116,12 @@ WHERE F1.ColumnName = @ColumnName AND F2.FormName = @FormName AND F2.[Procedure]
                 End If
             Else
                 sb_Column.Visible = False
-                sb_Column.Width = 0
+                sb_Column.Width = sb_Column.MinimumWidth
             End If
 
         Else
             sb_Column.Visible = False
-            sb_Column.Width = 0
+            sb_Column.Width = sb_Column.MinimumWidth
         End If
 
     End Sub

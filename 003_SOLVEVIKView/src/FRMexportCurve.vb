@@ -260,6 +260,7 @@ Public Class FRMexportCurve
                 .Columns.Add("NJOBcalc", Type.GetType("System.Int32"))
                 .Columns.Add("CHARS", Type.GetType("System.String"))
                 .Columns.Add("NANG", Type.GetType("System.Int16"))
+                .Columns.Add("R1", Type.GetType("System.Decimal"))
                 .Columns.Add("R2", Type.GetType("System.Int16"))
                 .Columns.Add("FatorR2", Type.GetType("System.Decimal"))
                 .Columns.Add("E14", Type.GetType("System.Decimal"))
@@ -307,6 +308,7 @@ Public Class FRMexportCurve
 
             Try
                 rotation = Convert.ToDecimal(TBrotation.Text)
+                drNew("R1") = rotation
                 drNew("R2") = rotation
             Catch ex As Exception
                 Exit Sub
@@ -413,7 +415,6 @@ Public Class FRMexportCurve
             ' The row has no columns.
             Dim drNew As DataRow = (New DataTable()).NewRow
 
-            tbl_RESULT = VarCurve.CalculateCurve2(drNew, PressureFan_mmCA_PA, Lost)
 
             MessageBox.Show("Exportação não terminada!")
             Exit Sub
@@ -423,7 +424,6 @@ Public Class FRMexportCurve
 
             Dim drNew As DataRow = (New DataTable()).NewRow
 
-            tbl_RESULT = VarCurve.CalculateCurve2(drNew, PressureFan_mmCA_PA, Lost)
 
             MessageBox.Show("Exportação não terminada!")
             Exit Sub

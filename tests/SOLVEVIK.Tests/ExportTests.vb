@@ -29,13 +29,15 @@ Public Class ExportTests
         GetType(ComboBox).GetMethod("OnSelectionChangeCommitted", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(cb, {EventArgs.Empty})
     End Sub
 
-    ''' <summary>Runs the action; returns the sheets the Excel stand-in wrote meanwhile, as rows of cells.</summary>
+    ''' <summary>Runs the action; returns (and removes) the sheets the Excel stand-in wrote meanwhile, as rows of cells.</summary>
     Private Shared Function NewSheets(action As Action) As List(Of String()())
         Directory.CreateDirectory(ExcelFolder)
         Dim before As New HashSet(Of String)(Directory.GetFiles(ExcelFolder))
         action()
-        Return Directory.GetFiles(ExcelFolder).Where(Function(f) Not before.Contains(f)).OrderBy(Function(f) f) _
-            .Select(Function(f) File.ReadAllLines(f).Select(Function(l) l.Split(ControlChars.Tab)).ToArray).ToList
+        Dim written = Directory.GetFiles(ExcelFolder).Where(Function(f) Not before.Contains(f)).OrderBy(Function(f) f).ToList
+        Dim sheets = written.Select(Function(f) File.ReadAllLines(f).Select(Function(l) l.Split(ControlChars.Tab)).ToArray).ToList
+        written.ForEach(AddressOf File.Delete)
+        Return sheets
     End Function
 
     Private Shared Function Click(f As Form, button As String) As List(Of String)
