@@ -225,7 +225,7 @@ VALUES (@UserName, @NomeVar, @ValorVar)"
                                                                     .IdUnType = Convert.ToInt16(Trim(Split(Split(line, "[:::]")(0), " ")(1))),
                                                                     .CoefToMultiple = coeftomultiple,
                                                                     .CoefToAdd = coeftoadd}
-                        GlobalVariables.UnDic.Add(Trim(Split(line, "[:::]")(0)).ToUpper, tmp_un)
+                        GlobalVariables.UnDic(Trim(Split(line, "[:::]")(0)).ToUpper) = tmp_un
                 End Select
 
             End While

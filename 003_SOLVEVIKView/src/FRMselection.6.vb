@@ -109,6 +109,7 @@ Partial Public Class FRMselection
 
         '-------------------------------------
         'passar informação para o dicionario
+        If Dictionary_String.ContainsKey("FanDesc") Then Dictionary_String.Remove("FanDesc")
         Dictionary_String.Add("FanDesc", TBinfo_FanDesc.Text)
 
         '-------------------------------------

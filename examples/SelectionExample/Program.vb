@@ -22,6 +22,11 @@ Module Program
             .set_SoundCalc = True, .set_Sound = "A", .set_Att = "A", .set_DLL = 1}
 
         If args.Contains("--dialog") Then
+            ' InitializeSelection opens SOLVEVIK_DB.db and its settings folder C:\SOLVEVIK from the
+            ' working folder, as the program does when it runs from its own folder.
+            Directory.SetCurrentDirectory(folder)
+            ' The form reads USERDOMAIN as Windows sets it.
+            If Environment.GetEnvironmentVariable("USERDOMAIN") Is Nothing Then Environment.SetEnvironmentVariable("USERDOMAIN", Environment.MachineName)
             sel.InitializeSelection()
             Console.WriteLine("returned: " & sel.get_Import)
             If sel.get_Import Then
