@@ -135,6 +135,7 @@ Partial Public Class FRMcurve
     ''' noise code computes, as its check box does.
     ''' </summary>
     Private Sub BTaten_Click(sender As Object, e As EventArgs) Handles BTaten.Click
+        InitializeAttenuationScale()
         CBOXmanta.Checked = Not CBOXmanta.Checked
         CBOXmanta_Click(CBOXmanta, e)
     End Sub

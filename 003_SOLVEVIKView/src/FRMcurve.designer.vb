@@ -822,6 +822,7 @@ Partial Class FRMcurve
         '
         'RBattA
         '
+        Me.RBattA.Checked = True
         Me.RBattA.Font = New System.Drawing.Font("Arial", 9.75!)
         Me.RBattA.Location = New System.Drawing.Point(9, 29)
         Me.RBattA.Name = "RBattA"

@@ -247,7 +247,7 @@ Partial Public Class FRMselection
         ' on an unknown column name.
         Dim lr_DGVrow As DataRow = tmp_TableDGVresult.NewRow()
         For Each value As DataColumn In tmp_TableDGVresult.Columns
-            lr_DGVrow.Item(value.ColumnName) = DGVresult.CurrentRow.Cells(value.ColumnName).Value
+            lr_DGVrow.Item(value.ColumnName) = CType(DGVresult.CurrentRow.DataBoundItem, DataRowView).Row(value.ColumnName)
         Next
         FormCurve.Set_DGVrow = lr_DGVrow
 

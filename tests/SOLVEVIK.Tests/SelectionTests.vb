@@ -19,6 +19,11 @@ Public Class SelectionTests
 
     Public Sub New()
         F.Show()
+        ' Standard air, whatever an earlier run saved in the settings.
+        C(Of TextBox)("TB_t").Text = "20"
+        C(Of TextBox)("TB_pb").Text = "760"
+        C(Of TextBox)("TB_R").Text = "287.04"
+        C(Of TextBox)("TB_Ro").Text = "1.205"
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
