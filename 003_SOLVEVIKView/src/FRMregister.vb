@@ -118,7 +118,7 @@ Public Class FRMregister
    Private Sub BTSave_Click(sender As Object, e As EventArgs) Handles BTSave.Click
       ' GetChanges returns Nothing when no row was added, deleted or modified, and that Nothing is
       ' what gets handed over.
-      tmp_ClassFRM.Set_TableTransfer = tmp_TableDGV.GetChanges(DataRowState.Added Or DataRowState.Deleted Or DataRowState.Modified)
+      tmp_ClassFRM.Set_TableTransfer = tmp_TableDGV?.GetChanges(DataRowState.Added Or DataRowState.Deleted Or DataRowState.Modified)
 
       Try
          ' EditTable_ must return a value that converts to Boolean. Edit mode ends and the grid

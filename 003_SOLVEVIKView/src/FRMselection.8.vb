@@ -198,8 +198,8 @@ Partial Public Class FRMselection
             Case 35 'TORQUE
                 Dim FanDesc As String = ""
                 ' If the dictionary is Nothing or lacks "FanDesc", the exception is swallowed and
-                ' the torque form opens with an empty description.
-                Try : FanDesc = Dictionary_String("FanDesc") : Catch ex As Exception : End Try
+                ' the torque form opens with the selected fan's description.
+                Try : FanDesc = Dictionary_String("FanDesc") : Catch ex As Exception : FanDesc = TBinfo_FanDesc.Text : End Try
                 Dim myFRMtorque As New FRMtorque(FanDesc)
                 myFRMtorque.ShowDialog()
                 myFRMtorque.Dispose()
