@@ -32,9 +32,11 @@ Partial Public Class FRMselection
 
         tmp_TableDGVresult.Clear()
 
-        ' Combos inside GBSelection lose any default set above if they are among them.
+        ' Combos inside GBSelection lose any default set above if they are among them. A bound
+        ' combo on Mono lands on its first row at the first -1; clearing its text empties it.
         For Each cb As ComboBox In GBSelection.Controls.OfType(Of ComboBox)
             cb.SelectedIndex = -1
+            cb.Text = Nothing
         Next
         For Each ch As CheckBox In GBinformations.Controls.OfType(Of CheckBox)
             ch.Checked = False

@@ -133,6 +133,7 @@ Public Class AdminTests
         WithDialogs(Sub() Item(f, "TSMI35").PerformClick(),
                     Sub(d)
                         seen("fan") = Txt(d, "TBfanDesc")
+                        seen("units") = String.Join(" ", {"LBconjNomMotUn", "LBtorquePartMotUn", "LBtorquePartidaUn"}.Select(Function(n) Find(Of Label)(d, n).Text))
                         Fill(d, "TBptInstKw=5", "TBptAbsKw=4", "TBrotVent=1750", "TBtPart=5", "TBconjNomMot=10", "TBconjPart=2.5", "TBmomInMot=0.1", "TBPD2Vent=2")
                         Find(Of RadioButton)(d, "RBdirect").PerformClick()
                         seen("direct") = Txt(d, "TBtorquePartidaVsMot")
@@ -146,6 +147,7 @@ Public Class AdminTests
         Assert.Equal(Txt(f, "TBinfo_FanDesc"), seen("fan"))
         Assert.StartsWith("RLD-Q", seen("fan"))
         ' Direct: J = 0.1 + 2/4, a = (2π·1750/60)/5, T = J·a/9.81 against 10 × 2.5 kgf.m.
+        Assert.Equal("kgf·m kgf·m kgf·m", seen("units"))
         Dim a = 2 * Math.PI * 1750 / 60 / 5
         Assert.Equal(Math.Round(0.6 * a / 9.81 / 25 * 100, 2).ToString, seen("direct"))
         Assert.StartsWith("MOTOR ADEQUADO!", seen("directInfo"))

@@ -260,6 +260,7 @@ Public Class SelectionTests
 
     <Fact>
     Public Sub ClearAll_ResetsInputsFromSettings()
+        C(Of ComboBox)("CBfanType").SelectedIndex = 1
         Duty("CMW", "4", "3000", "12")
         Click("BTcalculate")
         C(Of TextBox)("TB_t").Text = "55"
@@ -276,6 +277,14 @@ Public Class SelectionTests
         Assert.True(C(Of RadioButton)("RB60").Checked)
         Assert.Equal("220/380", C(Of ComboBox)("CBtensao").SelectedItem)
         Assert.Equal(0, Grid.Rows.Count)
+        ' The three combos of GBSelection are empty, so Calculate asks for the series first.
+        For Each name In {"CBfanType", "CBserieLine", "CBarrangement"}
+            Assert.Equal(-1, C(Of ComboBox)(name).SelectedIndex)
+            Assert.Equal("", C(Of ComboBox)(name).Text)
+        Next
+        C(Of TextBox)("TB_q").Text = "3000"
+        C(Of TextBox)("TB_hs").Text = "12"
+        Assert.Equal({Text(19)}, Click("BTcalculate").ToArray)
     End Sub
 
     ' ---- Checks ----
