@@ -215,8 +215,8 @@ Partial Public Class FRMcurve
             Catch ex As Exception
             End Try
         Else
-            'Disable the X axis movement
-            Windows.Forms.Cursor.Position = PointToScreen(New System.Drawing.Point(Frm_MouseX, PointToClient(System.Windows.Forms.Cursor.Position).Y))
+            'Disable the X axis movement (Mono queues a new MouseMove for each set, so only when X moved)
+            If PointToClient(System.Windows.Forms.Cursor.Position).X <> Frm_MouseX Then Windows.Forms.Cursor.Position = PointToScreen(New System.Drawing.Point(Frm_MouseX, PointToClient(System.Windows.Forms.Cursor.Position).Y))
         End If
         Try
             If Frm_Procedure = 0 OrElse Frm_Procedure = 3 Then

@@ -115,6 +115,12 @@ Public Class CurveTests
         Raise(chart, If(click, "OnClick", "OnMouseMove"), e)
     End Sub
 
+    ''' <summary>Puts the screen pointer on the chart at a value, as the user's hand does; returns its screen X.</summary>
+    Private Shared Function Pointer(chart As Chart, x As Double, y As Double) As Integer
+        Cursor.Position = chart.PointToScreen(New Point(CInt(chart.ChartAreas(0).AxisX.ValueToPixelPosition(x)), CInt(chart.ChartAreas(0).AxisY.ValueToPixelPosition(y))))
+        Return Cursor.Position.X
+    End Function
+
     ''' <summary>Job 3, TipoCalculo 0: curves, work point on HT, info boxes, readouts, crosshair and its clearing.</summary>
     <Fact>
     Public Sub Curve_Type0_WorkPointReadoutsAndCrosshair()
@@ -133,6 +139,7 @@ Public Class CurveTests
             Assert.Equal(Math.Round(ht, 1), Num(c.TBinfo_HT))
             ' The readouts follow the mouse; a click locks X and draws the crosshair through the point.
             Dim tol = (ax.Maximum - ax.Minimum) / 100
+            Dim x0 = Pointer(chart, 3000, ht)
             MouseAt(chart, 3000, ht)
             Assert.InRange(Num(c.TBinfo_q_sel), 3000 - tol, 3000 + tol)
             Assert.InRange(Num(c.TBinfo_h_sel), ht - 2, ht + 2)
@@ -140,6 +147,21 @@ Public Class CurveTests
             Assert.True(c.CBxFixed.Checked)
             Assert.InRange(Values(chart.Series("temporaryY")).First, 3000 - tol, 3000 + tol)
             Assert.Equal({ax.Minimum, ax.Maximum}, Values(chart.Series("temporaryX")))
+            ' Locked, a move keeps the pointer on the clicked X and the pressure readout follows Y;
+            ' the form goes on answering (a move that makes endless moves is cut off after 5 s).
+            Dim moves = 0, waited = Stopwatch.StartNew
+            AddHandler chart.MouseMove, Sub()
+                                            moves += 1
+                                            If waited.Elapsed.TotalSeconds > 5 Then c.CBxFixed.Checked = False
+                                        End Sub
+            Pointer(chart, 4000, ht / 2)
+            MouseAt(chart, 4000, ht / 2)
+            While waited.Elapsed.TotalSeconds < 1
+                Application.DoEvents()
+            End While
+            Assert.True(waited.Elapsed.TotalSeconds < 5 AndAlso c.CBxFixed.Checked, moves & " moves in " & waited.Elapsed.ToString)
+            Assert.Equal(x0, Cursor.Position.X)
+            Assert.InRange(Num(c.TBinfo_h_sel), ht / 2 - 2, ht / 2 + 2)
             c.BTclearSerie.PerformClick()
             Assert.False(c.CBxFixed.Checked)
             Assert.DoesNotContain(chart.Series.Cast(Of Series), Function(x) x.Name.StartsWith("temporary"))
