@@ -1,10 +1,10 @@
 #!/usr/bin/env bash
 # Installs the Debian packages the program and its tests need, then starts CUPS with a "PDF"
-# queue (cups-pdf writes each print into ~/PDF).
+# queue (cups-pdf writes each print into ~/PDF); poppler-utils gives the tests pdftotext.
 set -euo pipefail
 export DEBIAN_FRONTEND=noninteractive
 need=""
-for p in mono-complete xvfb xauth cups printer-driver-cups-pdf; do
+for p in mono-complete xvfb xauth cups printer-driver-cups-pdf poppler-utils; do
     dpkg -s "$p" >/dev/null 2>&1 || need="$need $p"
 done
 if [ -n "$need" ]; then

@@ -329,6 +329,7 @@ WHERE ToPrint = 1"
         End Select
 
 
+        Dim state As Drawing2D.GraphicsState = TextUnit(ev)
         Select Case format
             Case "N0"
                 If CDbl(text) = 0 Then
@@ -358,6 +359,7 @@ WHERE ToPrint = 1"
             Case Else
                 ev.Graphics.DrawString(text, Cls_printFont, Cls_PenBrush, r, sf)
         End Select
+        ev.Graphics.Restore(state)
 
     End Sub
 
@@ -408,7 +410,23 @@ WHERE ToPrint = 1"
                 sf.Alignment = StringAlignment.Far
         End Select
 
+        Dim state As Drawing2D.GraphicsState = TextUnit(ev)
         ev.Graphics.DrawString(c.Text, Cls_printFont, Cls_PenBrush, r, sf)
+        ev.Graphics.Restore(state)
 
     End Sub
+
+    ''' <summary>
+    ''' Mono's printer Graphics draws text in points whatever the page unit, while shapes follow
+    ''' the page unit (1/100 inch). There the text is drawn in points scaled to 1/100 inch, so it
+    ''' lands in its layout rectangle; the preview draws right and is left as it is. The caller
+    ''' restores the returned state after drawing.
+    ''' </summary>
+    Private Function TextUnit(ev As System.Drawing.Printing.PrintPageEventArgs) As Drawing2D.GraphicsState
+        TextUnit = ev.Graphics.Save()
+        If Type.GetType("Mono.Runtime") IsNot Nothing AndAlso Cls_PrintType <> PrintTypeENum.Preview Then
+            ev.Graphics.PageUnit = GraphicsUnit.Point
+            ev.Graphics.ScaleTransform(0.72F, 0.72F, Drawing2D.MatrixOrder.Append)
+        End If
+    End Function
 End Class

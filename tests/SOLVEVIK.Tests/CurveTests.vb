@@ -294,24 +294,54 @@ Public Class CurveTests
         End Sub)
     End Sub
 
-    ''' <summary>Job 6: without a printer message 28; with the "PDF" queue the sheet lands in ~/PDF.</summary>
+    ''' <summary>
+    ''' Job 6: without a printer message 28; with the "PDF" queue the sheet of each mode lands in
+    ''' ~/PDF with its title, captions and values on the A4 page (pdftotext reads the page only).
+    ''' </summary>
     <Fact>
     Public Sub Print_ToPdfQueue()
-        Dim folder = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")
-        Dim count = Function() If(Directory.Exists(folder), Directory.GetFiles(folder, "*.pdf").Length, 0)
-        Dim before = count()
         Dim f = Selection("RLD-Q", "3000", "35")
+        Dim desc = Find(Of TextBox)(f, "TBinfo_FanDesc").Text
         InCurve(f, "BTcurve", Sub(c)
             Dim msgs = Nested(Sub() c.BTprint.PerformClick())
             Assert.Equal({New SOLVEVIK.Module.ObjectLookUp().GetText(28, SOLVEVIK.Values.Variables.LanguageReports)}, msgs)
-            c.CBprinters.SelectedItem = "PDF"
-            Assert.Empty(Nested(Sub() c.BTprint.PerformClick()))
+            Dim text = Printed(c)
+            For Each shown In {c.TB_ChartTitle.Text, desc, c.TB_Company.Text, c.LBinfo_q.Text & " " & c.TBinfo_q.Text & " " & c.LBunit_q.Text, "3000", c.LBinfo_VD.Text & " " & c.TBinfo_VD.Text & " " & c.LBunit_VD.Text, c.LBinfo_t.Text, c.LbObservation.Text}
+                Assert.Contains(Words(shown), text)
+            Next
         End Sub)
+        InCurve(f, "BTnoise", Sub(c)
+            c.RBattA.PerformClick()
+            Enter(c, "5")
+            Dim text = Printed(c)
+            For Each shown In {desc, c.LBsoundPower.Text, c.LBattenuationScale.Text, c.LBsoundPowerScale.Text & " " & c.TBsoundPowerScale.Text, c.LBattenuationDistance.Text & " " & c.TBattenuationDistance.Text, c.LBinfo_VD.Text}
+                Assert.Contains(Words(shown), text)
+            Next
+        End Sub)
+    End Sub
+
+    ''' <summary>Prints the sheet to the "PDF" queue and returns the new PDF's text, words joined by single spaces.</summary>
+    Private Function Printed(c As FRMcurve) As String
+        Dim folder = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")
+        Dim before = If(Directory.Exists(folder), Directory.GetFiles(folder, "*.pdf"), {})
+        c.CBprinters.SelectedItem = "PDF"
+        Assert.Empty(Nested(Sub() c.BTprint.PerformClick()))
         Dim waited = Stopwatch.StartNew
-        While waited.Elapsed.TotalSeconds < 60 AndAlso count() = before
+        While waited.Elapsed.TotalSeconds < 60
+            For Each pdf In If(Directory.Exists(folder), Directory.GetFiles(folder, "*.pdf").Except(before), {})
+                Using p = Process.Start(New ProcessStartInfo("pdftotext", """" & pdf & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+                    Dim text = p.StandardOutput.ReadToEnd
+                    p.WaitForExit()
+                    If p.ExitCode = 0 AndAlso text.Trim <> "" Then Return Words(text)
+                End Using
+            Next
             Threading.Thread.Sleep(500)
         End While
-        Assert.True(count() > before, "no PDF in " & folder)
-    End Sub
+        Throw New TimeoutException("no PDF in " & folder)
+    End Function
+
+    Private Shared Function Words(text As String) As String
+        Return String.Join(" ", text.Split({" "c, vbLf(0)}, StringSplitOptions.RemoveEmptyEntries))
+    End Function
 
 End Class
