@@ -170,6 +170,9 @@ Public Class CLSopenAllObjects
                 Dictionary_Decimal = FRMselection.Get_Dictionary_Decimal_Value
                 Dictionary_Double = FRMselection.Get_Dictionary_Double_Value
             End If
+            ' A form shown with ShowDialog is not disposed when it closes, so it is released here
+            ' with the windows it owns; left to the finalizer, they fail once GDI+ has shut down.
+            FRMselection.Dispose()
         End If
     End Sub
 
@@ -303,8 +306,8 @@ Public Class CLSopenAllObjects
             Dictionary_Decimal.Add("pb", cls_pb)
 
             ' The description is built from the fan line and size plus the NANG, CLS and RC
-            ' columns of the result row, so those columns must exist for every calculation type.
-            Dictionary_String.Add("FanDesc", tmp_CalculateModule.FanDesc(cls_SerieLinha, cls_Tamanho, tmp_dtResultado.Rows(0)("NANG"), tmp_dtResultado.Rows(0)("CLS"), tmp_dtResultado.Rows(0)("RC")))
+            ' columns of the result row; a type that leaves them empty gets the form's defaults.
+            Dictionary_String.Add("FanDesc", tmp_CalculateModule.FanDesc(cls_SerieLinha, cls_Tamanho, IIf(IsDBNull(tmp_dtResultado.Rows(0)("NANG")), 0, tmp_dtResultado.Rows(0)("NANG")), IIf(IsDBNull(tmp_dtResultado.Rows(0)("CLS")), 0, tmp_dtResultado.Rows(0)("CLS")), IIf(IsDBNull(tmp_dtResultado.Rows(0)("RC")), Nothing, tmp_dtResultado.Rows(0)("RC"))))
             cls_result = tmp_dtResultado.Rows(0)
             Dim tmp_Curve As CLScurve = New CLScurve
             ' Only types 0, 1 and 2 build a curve. Type 3 leaves cls_char_points as the empty
@@ -331,6 +334,7 @@ Public Class CLSopenAllObjects
             ' Values are copied by column name. Columns missing from this calculation type are
             ' simply not stored, and their getters return Nothing.
             For Each tmp_Column As DataColumn In tmp_dtResultado.Columns
+                If IsDBNull(tmp_dtResultado.Rows(0)(tmp_Column)) Then Continue For
                 Select Case tmp_Column.ColumnName
                     Case "hs", "HSST", "HT", "HTST", "PABSE", "PABST", "q", "R2", "REND", "Ro", "t", "VD", "VP"
                         Dictionary_Decimal.Add(tmp_Column.ColumnName, tmp_dtResultado.Rows(0)(tmp_Column.ColumnName))
@@ -342,9 +346,10 @@ Public Class CLSopenAllObjects
                 End Select
             Next
 
-            ' The sound spectrum is computed only when sound is requested and a sound option
-            ' string is given. Otherwise the sound row and attenuation row stay Nothing.
-            If cls_SoundCalc = True Then
+            ' The sound spectrum is computed only when sound is requested, the type carries noise
+            ' data and a sound option string is given. Otherwise the sound row and attenuation row
+            ' stay Nothing.
+            If cls_SoundCalc = True AndAlso Not IsDBNull(tmp_dtResultado.Rows(0)("NJOBruido")) AndAlso Not IsDBNull(tmp_dtResultado.Rows(0)("DF")) Then
                 If Not IsNothing(cls_Sound) AndAlso Not String.IsNullOrWhiteSpace(cls_Sound) Then
 
                     Dim tmp_pointsForSound As DataTable = New DataTable

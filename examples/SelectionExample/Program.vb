@@ -4,13 +4,13 @@ Imports SOLVEVIK.View
 ''' <summary>
 ''' A calling program: runs a selection without a window (ExecuteSelection), or opens the
 ''' selection dialog (InitializeSelection, with --dialog) and prints what it returns.
-''' Arguments: series size flow pressure catalogue-folder [--dialog]
+''' Arguments: series size flow pressure catalogue-folder [arrangement, 3 when left out] [--dialog]
 ''' </summary>
 Module Program
 
     Function Main(args As String()) As Integer
         If args.Length < 5 Then
-            Console.WriteLine("usage: SelectionExample series size flow[m3/h] pressure[mmH2O] catalogue-folder [--dialog]")
+            Console.WriteLine("usage: SelectionExample series size flow[m3/h] pressure[mmH2O] catalogue-folder [arrangement] [--dialog]")
             Return 2
         End If
         Dim folder As String = args(4)
@@ -18,7 +18,7 @@ Module Program
             .set_SerieLinha = args(0), .set_Tamanho = args(1),
             .set_q = Double.Parse(args(2), Globalization.CultureInfo.InvariantCulture),
             .set_hs = Double.Parse(args(3), Globalization.CultureInfo.InvariantCulture),
-            .set_hz = 60, .set_arrangement = "3", .set_FolderDB = folder,
+            .set_hz = 60, .set_arrangement = If(args.Length > 5 AndAlso args(5) <> "--dialog", args(5), "3"), .set_FolderDB = folder,
             .set_SoundCalc = True, .set_Sound = "A", .set_Att = "A", .set_DLL = 1}
 
         If args.Contains("--dialog") Then

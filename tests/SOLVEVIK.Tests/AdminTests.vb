@@ -63,6 +63,26 @@ Public Class AdminTests
         Return f
     End Function
 
+    '--- Job: Proposal > Test selection for calling program
+
+    ''' <summary>
+    ''' The code's own duty point (RLD-Q 315, 3000 m3/h, 35.088 mmH2O, 11 °C) runs on the catalogue
+    ''' in C:\SOLVEVIK and lands in its result file.
+    ''' </summary>
+    <Fact>
+    Public Sub TestSelection_WritesTheResultFile()
+        Const result As String = "C:\Users\tester\Desktop\SOLVEVIK_Teste_4.0.TXT"
+        If File.Exists(result) Then File.Delete(result)
+        Dim f = Selection()
+        Assert.Empty(WithDialogs(Sub() Item(f, "TSMI10").PerformClick()))
+        Dim lines = File.ReadAllLines(result)
+        Assert.Equal({"Erro number 0", "Erro        All ok!", "Descrição   RLD-Q 315 class I"}, lines.Take(3))
+        Assert.Contains("R2    Rotação RPM                    1733", lines)
+        ' The sound rows, the attenuation rows and a line for each curve point follow.
+        Assert.Equal(16, lines.Count(Function(l) l.StartsWith("HZ")))
+        Assert.True(lines.Count(Function(l) l.StartsWith(".")) > 10)
+    End Sub
+
     '--- Runtime admin menu
 
     <Fact>

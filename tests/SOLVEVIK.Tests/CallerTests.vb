@@ -1,4 +1,3 @@
-Imports System.IO
 Imports SOLVEVIK.Values
 Imports SOLVEVIK.View
 Imports Xunit
@@ -12,13 +11,10 @@ Public Class CallerTests
     Implements IDisposable
 
     ' ExecuteSelection opens Folder & "\SOLVEVIK_DB.db" as one file name, as the code's own test
-    ' does with "C:\SOLVEVIK"; it also replaces the program's connection string, put back after.
+    ' does with "C:\SOLVEVIK" (the fixture puts the catalogue there, as the start does); it also
+    ' replaces the program's connection string, put back after.
     Private Const Folder As String = "C:\SOLVEVIK"
     Private ReadOnly savedConnection As String = Variables.CONSQLite
-
-    Public Sub New()
-        File.Copy("SOLVEVIK_DB.db", Folder & "\SOLVEVIK_DB.db", True)
-    End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
         Variables.CONSQLite = savedConnection
@@ -62,6 +58,28 @@ Public Class CallerTests
         Next
         Assert.True(att("HZ63") < att("HZ1000"))
         Assert.InRange(CDbl(att("rwe")), 60.0, 100.0)
+    End Sub
+
+    ''' <summary>
+    ''' Types 1, 2 and 3 return their row, description and speed; with no noise data for the type
+    ''' the sound rows stay Nothing. Only types 1 and 2 build a curve.
+    ''' </summary>
+    <Theory>
+    <InlineData("CMW", "500", 6000.0, 0.0, "3", "CMW 500 class 0", True)>
+    <InlineData("JTF", "355", 4000.0, 0.0, "3", "JTF 355/28 class I", True)>
+    <InlineData("AXR", "500", 5000.0, 30.0, "4", "AXR 500/20 class II", False)>
+    Public Sub ExecuteSelection_OtherTypes_GiveTheirResult(serie As String, size As String, q As Double, hs As Double, arrangement As String, desc As String, curve As Boolean)
+        Dim sel = Caller(serie, size, q, hs)
+        sel.set_arrangement = arrangement
+        sel.ExecuteSelection()
+
+        Assert.Equal(0S, sel.Get_ErroNumber)
+        Assert.Equal(desc, sel.Get_FanDesc)
+        Assert.Equal(size, sel.Get_result("CHARS"))
+        Assert.Equal(CDec(sel.Get_result("R2")), sel.Get_R2)
+        Assert.Equal(curve, sel.Get_char_points.Rows.Count > 0)
+        Assert.Null(sel.Get_sound_row)
+        Assert.Null(sel.Get_att_row)
     End Sub
 
     <Fact>
@@ -110,10 +128,12 @@ Public Class CallerTests
         Dim sel As New CLSopenAllObjects With {.set_q = 3000, .set_hs = 35.088, .set_DLL = 1}
         Dim dllVisible As Boolean
         Dim opened As New List(Of String)
+        Dim dialog As FRMselection = Nothing
         WithDialogs(AddressOf sel.InitializeSelection,
             Sub(f)
                 Dim frm = TryCast(f, FRMselection)
                 If frm Is Nothing Then Return
+                dialog = frm
                 dllVisible = Find(Of Button)(frm, "BTexportDLL").Visible
                 ClosingOthers(frm, opened,
                     Sub()
@@ -136,6 +156,8 @@ Public Class CallerTests
             End Sub)
 
         Assert.True(dllVisible)
+        ' Released with the windows it owns: left to the finalizer, they end the caller with a GDI+ error.
+        Assert.True(dialog.IsDisposed)
         Assert.True(sel.get_Import, String.Join(" | ", opened))
         Assert.Equal("RLD-Q", sel.get_serie)
         Assert.Equal("3", sel.get_arrangement)

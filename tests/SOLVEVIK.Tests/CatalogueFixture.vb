@@ -32,6 +32,8 @@ Public Class CatalogueFixture
         Dim target As String = Path.Combine(Environment.CurrentDirectory, "SOLVEVIK_DB.db")
         If File.Exists(target) Then File.Delete(target)
         MakeCatalogue(target)
+        ' As scripts/start.sh: the code's fixed folder names this file under Mono.
+        File.Copy(target, "C:\SOLVEVIK\SOLVEVIK_DB.db", True)
         Dim settings As String = Path.Combine("C:\SOLVEVIK", "CustomSettingsSOLVEVIK.txt")
         If File.Exists(settings) Then File.Delete(settings)
         If Environment.GetEnvironmentVariable("USERDOMAIN") Is Nothing Then Environment.SetEnvironmentVariable("USERDOMAIN", "TALVILIO")
