@@ -145,9 +145,9 @@ VALUES (@UserName, @NomeVar, @ValorVar)"
             Try
                 While fileReader.Peek <> -1
                     line = fileReader.ReadLine
-                        ' A duplicate key makes Add throw. The empty Catch then stops reading, so
-                        ' later file lines are treated as missing and replaced by their defaults.
-                        Dic_FileExisting.Add(Trim(Split(line, "[:::]")(0)), line)
+                        ' A repeated key keeps its last line, so reading goes on to the end of the
+                        ' file and later saved values are kept.
+                        Dic_FileExisting(Trim(Split(line, "[:::]")(0))) = line
                 End While
             Catch ex As Exception
             Finally

@@ -202,9 +202,9 @@ Public Class SettingsTests
     End Sub
 
     <Fact>
-    Public Sub Start_MergesFileWithDefaults_KeepsKnownKeys_DropsUnknown_AddsMissing()
+    Public Sub Start_MergesFileWithDefaults_KeepsKnownKeys_DropsUnknownAndRepeated_AddsMissing()
         Dim defaults = File.ReadAllLines(SettingsFile)
-        File.WriteAllLines(SettingsFile, {"FRMcurve 3[:::]33", "Old key[:::]1", "Language[:::]ITA"})
+        File.WriteAllLines(SettingsFile, {"FRMcurve 3[:::]33", "Old key[:::]1", "Old key[:::]2", "Language[:::]ITA"})
         Assert.Empty(Restart())
         Dim lines = File.ReadAllLines(SettingsFile)
         Assert.Equal(defaults.Select(Function(l) If(l.StartsWith("FRMcurve 3["), "FRMcurve 3[:::]33", If(l.StartsWith("Language["), "Language[:::]ITA", l))), lines)
