@@ -51,8 +51,8 @@ Public Class CLSdbSQLite
     End Function
     ''' <summary>
     ''' Returns False at once if a table has no column list or a column has an unmapped type,
-    ''' leaving earlier tables in place. Insert failures are swallowed. The final result is True
-    ''' when the password change or any table copy succeeded.
+    ''' leaving earlier tables in place. A failed insert or password change returns False. Otherwise
+    ''' the result is True when the password change or any table copy succeeded.
     ''' </summary>
     Public Function CreateTables() As Boolean
         'cria a connection string
@@ -269,7 +269,7 @@ Public Class CLSdbSQLite
 
                                 ' All rows of one table go in one transaction. If a row throws,
                                 ' the transaction is disposed without Commit, so the table stays
-                                ' empty and the loop moves on.
+                                ' empty and the method returns False.
                                 Using transaction = connection.BeginTransaction()
                                     For Each tmp_RowInsert As DataRow In tmp_tableData.Rows
                                         For i = 0 To tmp_tableData.Columns.Count - 1
@@ -291,7 +291,7 @@ Public Class CLSdbSQLite
                                 ' password.
                                 MsgBox("Invalid connection string to DB! Wrong password!", MsgBoxStyle.Exclamation, "Example Company")
                             Catch ex As Exception
-
+                                Return False
                             Finally
                                 If connection.State <> ConnectionState.Closed Then connection.Close()
                                 connection.Dispose()
@@ -314,7 +314,7 @@ Public Class CLSdbSQLite
                     conn.ChangePassword("SOLVEVIK_Catalogue_2026")
                     tmp_Return = True
                 Catch ex As Exception
-
+                    Return False
                 Finally
                     If conn.State <> ConnectionState.Closed Then conn.Close()
                     conn.Dispose()
