@@ -121,7 +121,7 @@ Public Class CLSnoise
                         ' minus 10.9, rounded; an RWE of 80 gives 69.
                         _row("rwa") = CalculateRWA(_RWEfonte, _RWE, 1, True, _row)
                     Else
-                        _row("rwa") = CalculateRWA(0, _RWE, 1, False, Nothing)
+                        _row("rwa") = CalculateRWA(0, _RWEfonte, 1, False, Nothing)
                     End If
 
                     _row("Ponto") = sb_Ponto

@@ -53,9 +53,13 @@ Public Class CallerTests
         Dim sound As DataRow = sel.Get_sound_row
         Dim att As DataRow = sel.Get_att_row
         Assert.Equal("O", sound("Ponto"))
-        For Each band In {"HZ63", "HZ125", "HZ250", "HZ500", "HZ1000", "HZ2000", "HZ4000", "HZ8000"}
+        Dim bands = {"HZ63", "HZ125", "HZ250", "HZ500", "HZ1000", "HZ2000", "HZ4000", "HZ8000"}
+        For Each band In bands
             Assert.InRange(CDbl(sound(band)), 30.0, 110.0)
         Next
+        ' The series has no attenuation: the level at 1 m is the summed band power less 10.9 dB.
+        Dim power = 10 * Math.Log10(bands.Sum(Function(b) 10 ^ (CDbl(sound(b)) / 10)))
+        Assert.Equal(Math.Round(power - 10.9), CDbl(sound("rwa")))
         Assert.True(att("HZ63") < att("HZ1000"))
         Assert.InRange(CDbl(att("rwe")), 60.0, 100.0)
     End Sub
