@@ -208,7 +208,7 @@ Partial Public Class CLSselection
                                                     End If
 
                                                     ' Negative Y values are rejected.
-                                                    If Y >= 0D Then
+                                                    If Y > 0D Then
 
                                                         'R2
                                                         Select Case DR3("CalcTamHelice")
@@ -419,7 +419,7 @@ Partial Public Class CLSselection
                                                                     End If
 
                                                                     ' Same Y rule as the first pass.
-                                                                    If Y < 0D Then Continue For
+                                                                    If Y <= 0D Then Continue For
 
                                                                     'R2
                                                                     Select Case DR3("CalcTamHelice")
