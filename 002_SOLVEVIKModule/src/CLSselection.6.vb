@@ -261,7 +261,7 @@ FROM BREasyVent.T_Curva4_Teste AS F1 WITH(NOLOCK)
 								ON F1.Codigo = F2.Codigo
 						WHERE F1.NJOB = @NJOB AND F1.Tamanho = @Tamanho AND F1.NANG = @NANG
 						ORDER BY F2.Codigo DESC) AS L1
-		ON F1.NJOB = F2.NJOB AND F1.Codigo = F2.Codigo
+		ON F1.NJOB = L1.NJOB
 WHERE F1.NJOB = @NJOB AND F1.KX = @KX
 ORDER BY F1.Codigo DESC"
                 Else
