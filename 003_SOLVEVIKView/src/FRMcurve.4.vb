@@ -362,9 +362,9 @@ Partial Public Class FRMcurve
                 .DataSource = Manta_DT
                 .DisplayMember = "MantaDesc"
                 .ValueMember = "IDauto"
-                ' SelectedIndex is set after DataSource, so the list already holds the blanket
-                ' rows when the index is applied.
-                .SelectedIndex = tmp_ObjectLookUp.GetInt32("IDauto", "BREasyVent", "T_Manta", "DefaultValue = 1")
+                ' SelectedValue is set after DataSource, so the list already holds the blanket
+                ' rows when the value is applied.
+                .SelectedValue = tmp_ObjectLookUp.GetInt32("IDauto", "BREasyVent", "T_Manta", "DefaultValue = 1")
             End With
 
         End If
