@@ -302,7 +302,12 @@ Public Class FRMexportCurve
             drNew = TBL_CALC.NewRow()
             drNew("NJOBcalc") = Convert.ToInt16(Split(CBserieLine.SelectedValue, "|")(1))
             drNew("CHARS") = CBsize.Text
-            drNew("NANG") = Convert.ToInt16(TBNANG.Text)
+            Try
+                drNew("NANG") = Convert.ToInt16(TBNANG.Text)
+            Catch ex As Exception
+                MessageBox.Show(ex.Message, "Northwind Fans", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                Exit Sub
+            End Try
             ' Uses the same size field and the same /1000 scaling as the SetVariables1 call.
             drNew("VDD") = Convert.ToDouble(Split(CBsize.SelectedValue, "|")(1)) / 1000
 
@@ -311,6 +316,7 @@ Public Class FRMexportCurve
                 drNew("R1") = rotation
                 drNew("R2") = rotation
             Catch ex As Exception
+                MessageBox.Show(tmp_ObjectLookUp.GetText(46, Variables.Language), "Northwind Fans", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 Exit Sub
             End Try
 
