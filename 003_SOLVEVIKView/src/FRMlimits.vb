@@ -45,17 +45,19 @@ Public Class FRMlimits
         e.Handled = SOLVEVIK.[Module].STRvalControlNumeric.ControlValueIntHigual(e, sender.Text.ToString, 0)
     End Sub
     ''' <summary>
-    ''' Each box is converted before DialogResult is set; an empty or unparsable box throws first
-    ''' and the dialog stays open.
+    ''' Every box is parsed before any value is stored; if one is empty or unparsable nothing is
+    ''' stored and the dialog stays open.
     ''' </summary>
     Private Sub BTSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BTSave.Click
-        Variables.Pe_Limit = Math.Abs(Convert.ToDouble(TBlimit_pe.Text))
-        Variables.Vd_Pos = Math.Abs(Convert.ToDouble(TBlimit_V_pos.Text))
+        Dim d_pe, d_vPos, d_vNeg, d_pePos, d_peNeg As Double
+        If Not (Double.TryParse(TBlimit_pe.Text, d_pe) AndAlso Double.TryParse(TBlimit_V_pos.Text, d_vPos) AndAlso Double.TryParse(TBlimit_V_neg.Text, d_vNeg) AndAlso Double.TryParse(TBlimit_pe_pos.Text, d_pePos) AndAlso Double.TryParse(TBlimit_pe_neg.Text, d_peNeg)) Then Return
+        Variables.Pe_Limit = Math.Abs(d_pe)
+        Variables.Vd_Pos = Math.Abs(d_vPos)
         ' The typed sign is dropped and the value negated, so the stored negative bound is never
         ' positive; typing 5 or -5 stores -5.
-        Variables.Vd_Neg = Math.Abs(Convert.ToDouble(TBlimit_V_neg.Text)) * -1
-        Variables.Pe_Pos = Math.Abs(Convert.ToDouble(TBlimit_pe_pos.Text))
-        Variables.Pe_Neg = Math.Abs(Convert.ToDouble(TBlimit_pe_neg.Text)) * -1
+        Variables.Vd_Neg = Math.Abs(d_vNeg) * -1
+        Variables.Pe_Pos = Math.Abs(d_pePos)
+        Variables.Pe_Neg = Math.Abs(d_peNeg) * -1
  
 
         Me.DialogResult = System.Windows.Forms.DialogResult.OK

@@ -239,13 +239,18 @@ Public Class SelectionTests
     End Sub
 
     <Fact>
-    Public Sub Limits_Cancel_KeepsResultsAndValues()
+    Public Sub Limits_CancelOrAnEmptyBox_KeepsResultsAndValues()
         Duty("JTF", "4", "3000", "0")
         Click("BTcalculate")
+        Dim stayed As Boolean
         Menu("TSMlimit", Sub(d)
                              Find(Of TextBox)(d, "TBlimit_V_pos").Text = "9"
+                             Find(Of TextBox)(d, "TBlimit_pe_neg").Text = ""
+                             Find(Of Button)(d, "BTSave").PerformClick()
+                             stayed = d.DialogResult = DialogResult.None
                              Find(Of Button)(d, "BTexit").PerformClick()
                          End Sub)
+        Assert.True(stayed)
         Assert.Equal(Limits(1), Variables.Vd_Pos)
         Assert.Equal(5, Grid.Rows.Count)
     End Sub
