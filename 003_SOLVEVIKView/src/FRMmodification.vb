@@ -186,10 +186,12 @@ Public Class FRMmodification
         ' Há dados a inserir no GBinformations
         '*****************************************************
 
+        Dim tmp_R2 As Decimal
         For Each text As TextBox In GBinformations.Controls.OfType(Of TextBox)()
             ' Any empty value box stops the save here. This happens before the dictionaries are
             ' cleared, so they stay unchanged.
             If (String.IsNullOrWhiteSpace(text.Text)) Then Return
+            If text.Name = "TBinfo_R2" AndAlso Not Decimal.TryParse(text.Text, tmp_R2) Then Return
         Next
         '*****************************************************
         ' Copia os elementos para o Dictionary
@@ -264,9 +266,10 @@ Public Class FRMmodification
     '*****************************************************
     Private Sub TB_DoubleClick(sender As Object, e As EventArgs) Handles TBinfo_PABSE.DoubleClick, TBinfo_PABST.DoubleClick, TBinfo_t.DoubleClick, TBinfo_pb.DoubleClick, TBinfo_q.DoubleClick, TBinfo_HT.DoubleClick, TBinfo_HTST.DoubleClick, TBinfo_HSST.DoubleClick, TBinfo_hs.DoubleClick
         Try
-            Dim FrmUnSingle As New FrmUnSingle("FRMselection", sender.Tag, False, sender.text)
-            ' Any exception from the unit form is swallowed.
-            FrmUnSingle.ShowDialog()
+            Using FrmUnSingle As New FrmUnSingle("FRMselection", sender.Tag, False, sender.text)
+                ' Any exception from the unit form is swallowed.
+                FrmUnSingle.ShowDialog()
+            End Using
         Catch ex As Exception
 
         End Try

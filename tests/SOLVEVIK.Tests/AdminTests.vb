@@ -129,14 +129,23 @@ Public Class AdminTests
     Public Sub Edit_BringsTheSavedValuesBackToTheSelection()
         Dim f = Calculated()
         Dim serie As String = Nothing
+        Dim stayed As Boolean
         Dim texts = WithDialogs(Sub() Find(Of Button)(f, "BTedit").PerformClick(),
                                 Sub(d)
                                     serie = Find(Of ComboBox)(d, "CBserieLine").Text
                                     Find(Of ComboBox)(d, "CBsize").Text = "355"
                                     Find(Of TextBox)(d, "TBinfo_hs").Text = "40"
                                     Find(Of TextBox)(d, "TBinfo_VP").Text = "12.34"
+                                    ' A speed typed with a letter is not saved, and the dialog stays open.
+                                    Dim r2 = Find(Of TextBox)(d, "TBinfo_R2")
+                                    Dim speed = r2.Text
+                                    r2.Text = speed & "x"
+                                    Find(Of Button)(d, "BTSave").PerformClick()
+                                    stayed = d.DialogResult = DialogResult.None
+                                    r2.Text = speed
                                     Find(Of Button)(d, "BTSave").PerformClick()
                                 End Sub)
+        Assert.True(stayed)
         Assert.Single(texts)
         Assert.Equal("RLD-Q", serie)
         Assert.Equal("40", Txt(f, "TBinfo_hs"))
