@@ -44,6 +44,7 @@ Public Class FRMregister
          ' table stays bound but is already emptied, so the grid shows no rows.
          tmp_TableDGV = CallByName(tmp_ClassFRM, "GetTable_" & Me.Tag.ToString, CallType.Method)
       Catch ex As Exception
+         MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
          Exit Sub
       End Try
 
@@ -129,6 +130,7 @@ Public Class FRMregister
             BTrefresh_Click(Nothing, Nothing)
          End If
       Catch ex As Exception
+         MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
          Exit Sub
       End Try
    End Sub
