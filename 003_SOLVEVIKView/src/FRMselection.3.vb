@@ -518,7 +518,7 @@ Partial Public Class FRMselection
             For Each row As DataRow In Data.DataTableExtensions.CopyToDataTable(m_DTtmpSize.Select("", "Orden ASC")).DefaultView.ToTable(True, New String() {"Tamanho", "Publico"}).Rows
                 Dim TSMIsize As New ToolStripMenuItem()
                 With TSMIsize
-                    ' The Name is the size text, which the Items lookup by name below depends on.
+                    ' The Name is the size text.
                     .Name = row("Tamanho")
                     .Text = row("Tamanho")
                     .Tag = row("Publico")
@@ -553,7 +553,7 @@ Partial Public Class FRMselection
                 'Add SubPole
                 TSsize.Items.Add(TSMIsize)
 
-                AddHandler TSsize.Items(row("Tamanho").ToString()).MouseDown, AddressOf TSsize_Click
+                AddHandler TSMIsize.MouseDown, AddressOf TSsize_Click
 
                 ' Only sizes with Publico 0 receive power submenus.
                 If row("Publico") = 0 Then 'Block ITEMS without publico
@@ -568,7 +568,7 @@ Partial Public Class FRMselection
                                 .Name = sub_row("Potencia")
 
                                 If Variables.Language = "ENG" Then
-                                    .Text = "Pow. " & sub_row("Potencia").ToString() & " hrs"
+                                    .Text = "Pow. " & sub_row("Potencia").ToString() & " hp"
                                 Else
                                     .Text = "Pot. " & sub_row("Potencia").ToString() & " cv"
                                 End If
