@@ -16,11 +16,6 @@ Partial Public Class FRMselection
 
     Private Sub BTcalculate_Click(ByVal sender As Object, ByVal e As EventArgs) Handles BTcalculate.Click
 
-        ' The handler is detached while the grid is rebound, so replacing the data source raises
-        ' no SelectionChanged for old or new rows. A value of -1 marks that no row is chosen.
-        RemoveHandler DGVresult.SelectionChanged, AddressOf DGVresult_SelectionChanged
-        frm_IndewSelectedRow = -1
-
         Dim ClassGlobalFRM As New ObjectLookUp()
         Dim ir_Msg As DialogResult
 
@@ -50,6 +45,11 @@ Partial Public Class FRMselection
             Exit Sub
         End If
 
+
+        ' The handler is detached while the grid is rebound, so replacing the data source raises
+        ' no SelectionChanged for old or new rows. A value of -1 marks that no row is chosen.
+        RemoveHandler DGVresult.SelectionChanged, AddressOf DGVresult_SelectionChanged
+        frm_IndewSelectedRow = -1
 
         ' This passes True when the call comes from BTrotation or from the "AFRW" button built in
         ' BTrotation_Click, and False for any other sender.
@@ -87,6 +87,7 @@ Partial Public Class FRMselection
                 ' Only this path requires a nonzero pressure before calculating.
                 MessageBox.Show(ClassGlobalFRM.GetText(21, Language), "Exemplo Ventilação", MessageBoxButtons.OK,
                                 MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
+                AddHandler DGVresult.SelectionChanged, AddressOf DGVresult_SelectionChanged
                 Exit Sub
             End If
 
@@ -184,7 +185,7 @@ Partial Public Class FRMselection
         ' Actions stay disabled when no table came back. Message 49 follows when the table has no
         ' rows.
         GBactions.Enabled = Not IsNothing(tmp_TableDGVresult)
-        If tmp_TableDGVresult.Rows.Count = 0 Then ir_Msg = MessageBox.Show(ClassGlobalFRM.GetText(49, Language), "Exemplo Ventilação", MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
+        If Not IsNothing(tmp_TableDGVresult) AndAlso tmp_TableDGVresult.Rows.Count = 0 Then ir_Msg = MessageBox.Show(ClassGlobalFRM.GetText(49, Language), "Exemplo Ventilação", MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
         ' Selection is cleared before the handler is attached again. The grid therefore opens with
         ' nothing selected, and clearing fires no SelectionChanged.
         DGVresult.ClearSelection()
@@ -346,7 +347,8 @@ Partial Public Class FRMselection
         Dim is_set As String = InputBox(New ObjectLookUp().GetText(12, Language), "Exemplo Ventilação")
 
         '#Validar TextBox para Digitacao somente de numeros
-        Select Case (IsNumeric(is_set))
+        Dim is_setValue As Int16
+        Select Case (IsNumeric(is_set) AndAlso Int16.TryParse(is_set, is_setValue))
             ' Convert.ToInt16 below needs a whole number no larger than 32767. IsNumeric also
             ' accepts decimals such as 1450.5, which Convert.ToInt16 rejects with a
             ' FormatException.

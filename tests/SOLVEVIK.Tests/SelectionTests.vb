@@ -185,6 +185,9 @@ Public Class SelectionTests
         Duty("RLD-Q", "3", "3000", "35.088")
         Click("BTcalculate")
         Pick("315")
+        ' A speed with decimals is not taken.
+        Assert.Empty(Rotate("1925.5"))
+        Assert.Equal("3000", C(Of TextBox)("TB_q").Text)
         Assert.Empty(Rotate("1925"))
         ' q * n2/n1 and hs * (n2/n1)^2 with n1 = 1750.14
         Assert.Equal("3300", C(Of TextBox)("TB_q").Text)
