@@ -27,28 +27,29 @@ Partial Public Class FRMselection
         '-------------------------------------
         'AGRUPAR
         '-------------------------------------
-        Dim modificar As New FRMmodification
+        Using modificar As New FRMmodification
 
-        '-------------------------------------
-        'passagem de parametros para o FRMmodification
-        modificar.Set_get_Dictionary_Int16_Value = Dictionary_Int16
-        ' The three dictionaries go to FRMmodification and come back below only on OK; on cancel
-        ' neither they nor the text boxes are refreshed.
-        modificar.Set_get_Dictionary_String_Value = Dictionary_String
-        modificar.Set_get_Dictionary_Decimal_Value = Dictionary_Decimal
+            '-------------------------------------
+            'passagem de parametros para o FRMmodification
+            modificar.Set_get_Dictionary_Int16_Value = Dictionary_Int16
+            ' The three dictionaries go to FRMmodification and come back below only on OK; on cancel
+            ' neither they nor the text boxes are refreshed.
+            modificar.Set_get_Dictionary_String_Value = Dictionary_String
+            modificar.Set_get_Dictionary_Decimal_Value = Dictionary_Decimal
 
-        '-------------------------------------
-        'mostrar agrupamento, FRMmodification
-        modificar.ShowDialog()
+            '-------------------------------------
+            'mostrar agrupamento, FRMmodification
+            modificar.ShowDialog()
 
-        '-------------------------------------
-        'trabalhar resultados
-        If modificar.DialogResult <> Windows.Forms.DialogResult.OK Then Exit Sub
+            '-------------------------------------
+            'trabalhar resultados
+            If modificar.DialogResult <> Windows.Forms.DialogResult.OK Then Exit Sub
 
-        ' Read back only after OK, so FanDesc and the fields below always use the edited values.
-        Dictionary_Int16 = modificar.Set_get_Dictionary_Int16_Value
-        Dictionary_Decimal = modificar.Set_get_Dictionary_Decimal_Value
-        Dictionary_String = modificar.Set_get_Dictionary_String_Value
+            ' Read back only after OK, so FanDesc and the fields below always use the edited values.
+            Dictionary_Int16 = modificar.Set_get_Dictionary_Int16_Value
+            Dictionary_Decimal = modificar.Set_get_Dictionary_Decimal_Value
+            Dictionary_String = modificar.Set_get_Dictionary_String_Value
+        End Using
 
         '-------------------------------------
         TBinfo_FanDesc.Text = tmp_ClassFRM.FanDesc(Dictionary_String("serie"), Dictionary_String("CHARS"), _
