@@ -352,6 +352,7 @@ Partial Public Class FRMselection
     Private Sub TSMun_Click(sender As System.Object, e As System.EventArgs) Handles TSMfrmSelection.Click, TSMfrmCurve.Click
         Dim FRM_un As New FrmUn(sender.Tag)
         FRM_un.ShowDialog()
+        FRM_un.Dispose()
         ' The form is refreshed whatever the unit dialog returned.
         Me.RefreshForm()
     End Sub
