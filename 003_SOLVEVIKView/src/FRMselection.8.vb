@@ -54,10 +54,10 @@ Partial Public Class FRMselection
     Private Sub UpdateTableProgress()
         ' Tag holds the step counter; Convert.ToInt16 turns the initial Nothing into 0.
         TslProgress.Tag = Convert.ToInt16(TslProgress.Tag) + 1
-        ' The shown value is one step ahead of the counter: with a maximum of 10, the first update
-        ' gives (1 + 1) / 10 * 100 = 20 %. A maximum of 0 divides doubles by zero and gives
+        ' The shown value follows the counter: with a maximum of 10, the first update
+        ' gives 1 / 10 * 100 = 10 %. A maximum of 0 divides doubles by zero and gives
         ' Infinity or NaN instead of an error.
-        TslProgress.Text = Math.Round(Convert.ToDouble(Convert.ToInt16(TslProgress.Tag) + 1) / Convert.ToDouble(frm_MaxValue) * 100, 2).ToString & " %"
+        TslProgress.Text = Math.Round(Convert.ToDouble(Convert.ToInt16(TslProgress.Tag)) / Convert.ToDouble(frm_MaxValue) * 100, 2).ToString & " %"
     End Sub
 #End Region
 
@@ -209,6 +209,7 @@ Partial Public Class FRMselection
     Private Sub ExportCurve_Click(sender As Object, e As System.EventArgs)
         Dim myFRMexportCurve As New FRMexportCurve
         myFRMexportCurve.ShowDialog()
+        myFRMexportCurve.Dispose()
     End Sub
 
 #End Region
