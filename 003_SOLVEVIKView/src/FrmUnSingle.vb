@@ -91,8 +91,8 @@ Public Class FrmUnSingle
 #Region "BUTTONS"
     Private Sub BTSave_Click(sender As Object, e As EventArgs) Handles BTSave.Click
         Dim dic As New Dictionary(Of String, String)
-        ' A radio button must be checked here, since FirstOrDefault gives Nothing when none is.
-        Dim c As Un = If(Controls.OfType(Of RadioButton)().FirstOrDefault(Function(r) r.Checked).Tag, New Un)
+        ' FirstOrDefault gives Nothing when no radio button is checked; a new Un is used then.
+        Dim c As Un = If(Controls.OfType(Of RadioButton)().FirstOrDefault(Function(r) r.Checked)?.Tag, New Un)
         ' This key keeps the form name's case, while the UnDic key upper-cases it.
         dic.Add(Cls_FormName + " " + Cls_Tag, c.IdUn.ToString)
 
@@ -123,9 +123,9 @@ Public Class FrmUnSingle
         Dim c = Controls.OfType(Of RadioButton)().FirstOrDefault(Function(r) r.Checked)
         ' The entry is added or replaced.
         If UnDic.ContainsKey(Cls_FormName.ToUpper() & " " & Cls_Tag) Then
-            UnDic(Cls_FormName.ToUpper() & " " & Cls_Tag) = If(c.Tag, New Un)
+            UnDic(Cls_FormName.ToUpper() & " " & Cls_Tag) = If(c?.Tag, New Un)
         Else
-            UnDic.Add(Cls_FormName.ToUpper() & " " & Cls_Tag, If(c.Tag, New Un))
+            UnDic.Add(Cls_FormName.ToUpper() & " " & Cls_Tag, If(c?.Tag, New Un))
         End If
     End Sub
 
