@@ -124,9 +124,8 @@ Public Class FrmUn
         Dim RBList As New Dictionary(Of String, String)
 
         For Each GB In Tlp.Controls.OfType(Of GroupBox)()
-            ' Each group needs a checked button here, because FirstOrDefault returns Nothing
-            ' otherwise.
-            Dim unit As GlobalVariables.Un = CType(GB.Controls.OfType(Of RadioButton)().FirstOrDefault(Function(r) r.Checked).Tag, GlobalVariables.Un)
+            ' FirstOrDefault gives Nothing when no button of the group is checked; a new Un is used then.
+            Dim unit As GlobalVariables.Un = If(GB.Controls.OfType(Of RadioButton)().FirstOrDefault(Function(r) r.Checked)?.Tag, New GlobalVariables.Un)
             RBList.Add(Cls_FormName + " " + GB.Tag, unit.IdUn.ToString)
         Next
 
@@ -153,10 +152,10 @@ Public Class FrmUn
             Dim A_Un As GlobalVariables.Un
 
             If (GlobalVariables.UnDic.ContainsKey(Cls_FormName.ToUpper + " " + GB.Tag)) Then
-                GlobalVariables.UnDic(Cls_FormName.ToUpper + " " + GB.Tag) = CType(RB.Tag, GlobalVariables.Un)
+                GlobalVariables.UnDic(Cls_FormName.ToUpper + " " + GB.Tag) = If(RB?.Tag, New GlobalVariables.Un)
 
             Else
-                GlobalVariables.UnDic.Add(Cls_FormName.ToUpper + " " + GB.Tag, CType(RB.Tag, GlobalVariables.Un))
+                GlobalVariables.UnDic.Add(Cls_FormName.ToUpper + " " + GB.Tag, If(RB?.Tag, New GlobalVariables.Un))
             End If
         Next
     End Sub
