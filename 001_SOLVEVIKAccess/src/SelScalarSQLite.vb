@@ -70,7 +70,6 @@ Public Class SelScalarSQLite
                     ' with no message and the default result.
                     tmp_connection.Open()
                     Try
-                        Dim tmp_command As New SQLiteCommand
                         tmp_SQLitecommand.CommandType = CommandType.Text
                         ' The caller's command keeps this connection, which is closed when the
                         ' method returns. Set a new connection before running the command again.
@@ -116,7 +115,6 @@ Public Class SelScalarSQLite
                     tmp_connection.ConnectionString = CONSQLite
                     tmp_connection.Open()
                     Try
-                        Dim tmp_command As New SQLiteCommand
                         tmp_SQLitecommand.CommandType = CommandType.Text
                         tmp_SQLitecommand.Connection = tmp_connection
                         ' The implicit conversion turns a missing row into 0, while a DBNull
@@ -157,7 +155,6 @@ Public Class SelScalarSQLite
                     tmp_connection.ConnectionString = CONSQLite
                     tmp_connection.Open()
                     Try
-                        Dim tmp_command As New SQLiteCommand
                         tmp_SQLitecommand.CommandType = CommandType.Text
                         tmp_SQLitecommand.Connection = tmp_connection
                         ' A fractional result rounds to even, so 2.5 gives 2 and 3.5 gives 4. A
@@ -198,7 +195,6 @@ Public Class SelScalarSQLite
                     tmp_connection.ConnectionString = CONSQLite
                     tmp_connection.Open()
                     Try
-                        Dim tmp_command As New SQLiteCommand
                         tmp_SQLitecommand.CommandType = CommandType.Text
                         tmp_SQLitecommand.Connection = tmp_connection
                         ' Any nonzero number converts to True and 0 to False. Text other than

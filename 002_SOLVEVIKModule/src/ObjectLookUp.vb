@@ -145,8 +145,6 @@ WHERE F1.ColumnName = @ColumnName AND F2.FormName = @FormName AND F2.[Procedure]
 
         End Select
 
-        GetText = GetText
-
     End Function
 
     Public Sub GetUn(ByVal sb_IdUnType As Int16, ByRef sb_CoefToMultiple As Double, ByRef sb_CoefToAdd As Double)
@@ -208,8 +206,6 @@ WHERE F1.ColumnName = @ColumnName AND F2.FormName = @FormName AND F2.[Procedure]
                 Catch ex As Exception
                 End Try
         End Select
-
-        GetInt32 = GetInt32
 
     End Function
 
@@ -436,7 +432,6 @@ WHERE (F1.Usuario = @Usuario) AND (F2.ADMfunc = @ADMfunc1 OR F2.ADMfunc = @ADMfu
                 CanExecuteADMfunc = SelScalarSQLite.selDouble(tmp_SQLitecommand) > 0
         End Select
 
-        CanExecuteADMfunc = CanExecuteADMfunc
     End Function
 
 End Class

@@ -234,7 +234,6 @@ Public Class CLSopenAllObjects
         Dim tmp_CalculateModule As CLSselection
         Dim tmp_Ro As Decimal
         Dim tmp_dtResultado As DataTable = New DataTable
-        Dim tmp_dtCurvePoints As DataTable
 
         Dim dtTipoCalculo As DataTable = tmp_ExecuteSelectionModule.GetTipoCalculo(cls_SerieLinha, cls_Tamanho)
 

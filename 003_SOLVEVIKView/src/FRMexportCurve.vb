@@ -416,20 +416,9 @@ Public Class FRMexportCurve
 
         ElseIf Convert.ToInt16(Split(CBserieLine.SelectedValue, "|")(2)) = 2 Then
 
-            Dim PressureFan_mmCA_PA As Double, Lost As Double
-
-            ' The row has no columns.
-            Dim drNew As DataRow = (New DataTable()).NewRow
-
-
             MessageBox.Show("Exportação não terminada!")
             Exit Sub
         Else
-
-            Dim PressureFan_mmCA_PA As Double, Lost As Double
-
-            Dim drNew As DataRow = (New DataTable()).NewRow
-
 
             MessageBox.Show("Exportação não terminada!")
             Exit Sub

@@ -149,8 +149,6 @@ Public Class FrmUn
         For Each GB As GroupBox In Tlp.Controls.OfType(Of GroupBox)()
             Dim RB As RadioButton = GB.Controls.OfType(Of RadioButton)().FirstOrDefault(Function(r) r.Checked)
 
-            Dim A_Un As GlobalVariables.Un
-
             If (GlobalVariables.UnDic.ContainsKey(Cls_FormName.ToUpper + " " + GB.Tag)) Then
                 GlobalVariables.UnDic(Cls_FormName.ToUpper + " " + GB.Tag) = If(RB?.Tag, New GlobalVariables.Un)
 
