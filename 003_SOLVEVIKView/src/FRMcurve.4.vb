@@ -38,7 +38,7 @@ Partial Public Class FRMcurve
 
         ' Procedures 0 and 3 draw pressure and efficiency against flow, 1 draws curves by curve
         ' number, and any other value draws height against flow.
-        If Frm_Procedure = 0 OrElse Frm_Procedure = 3 Then
+        If Frm_Procedure = objFrmProcedure.Solved OrElse Frm_Procedure = objFrmProcedure.Insert Then
 
             '1. CURVES AT 100%
             tmp_TableChartCurve = tmp_ClassFRM.CalculateCurve0(Frm_DGVrow, 0, Frm_DGVrow!RPMref, Frm_DGVrow!Hz, Frm_DGVrow!Ref)
@@ -209,7 +209,7 @@ Partial Public Class FRMcurve
             ' efficiency range. On the primary axis it would be scaled to pressure.
             CurveChart.Series("REND").YAxisType = Charting.AxisType.Secondary
 
-        ElseIf Frm_Procedure = 1 Then
+        ElseIf Frm_Procedure = objFrmProcedure.Import Then
 
             '2. RANGUES GRAPHICS
             tmp_TableChartCurve = tmp_ClassFRM.CalculateCurve1(Frm_DGVrow, 2)

@@ -208,7 +208,7 @@ Partial Public Class FRMcurve
             ' Errors from converting pixels to axis values are swallowed, so the readouts keep
             ' their last values.
             Try
-                If Frm_Procedure = 0 OrElse Frm_Procedure = 3 Then
+                If Frm_Procedure = objFrmProcedure.Solved OrElse Frm_Procedure = objFrmProcedure.Insert Then
                     'Show me the coordinates of the mouse pointer.
                     TBinfo_q_sel.Text = (Math.Round(CurveChart.ChartAreas(0).AxisX.PixelPositionToValue(e.X), 0)).ToString
                 End If
@@ -219,15 +219,15 @@ Partial Public Class FRMcurve
             If PointToClient(System.Windows.Forms.Cursor.Position).X <> Frm_MouseX Then Windows.Forms.Cursor.Position = PointToScreen(New System.Drawing.Point(Frm_MouseX, PointToClient(System.Windows.Forms.Cursor.Position).Y))
         End If
         Try
-            If Frm_Procedure = 0 OrElse Frm_Procedure = 3 Then
+            If Frm_Procedure = objFrmProcedure.Solved OrElse Frm_Procedure = objFrmProcedure.Insert Then
                 'Show me the coordinates of the mouse pointer.
                 TBinfo_h_sel.Text = (Math.Round(CurveChart.ChartAreas(0).AxisY.PixelPositionToValue(e.Y), 0)).ToString
                 TBinfo_REND_sel.Text = (Math.Round(CurveChart.ChartAreas(0).AxisY2.PixelPositionToValue(e.Y), 2)).ToString
-            ElseIf Frm_Procedure = 1 Then
+            ElseIf Frm_Procedure = objFrmProcedure.Import Then
                 'Show me the coordinates of the mouse pointer.
                 TBinfo_q_sel.Text = (Math.Round(CurveChart.ChartAreas(0).AxisX.PixelPositionToValue(e.X), 1)).ToString
                 TBinfo_h_sel.Text = Math.Abs((Math.Round(CurveChart.ChartAreas(0).AxisY.PixelPositionToValue(e.Y), 1))).ToString
-            ElseIf Frm_Procedure = 2 Then
+            ElseIf Frm_Procedure = objFrmProcedure.Selection Then
                 'Show me the coordinates of the mouse pointer.
                 TBinfo_q_sel.Text = (Math.Round(CurveChart.ChartAreas(0).AxisX.PixelPositionToValue(e.X), 1)).ToString
                 TBinfo_h_sel.Text = Math.Abs((Math.Round(CurveChart.ChartAreas(0).AxisY.PixelPositionToValue(e.Y), 1))).ToString
@@ -244,7 +244,7 @@ Partial Public Class FRMcurve
     End Sub
     Private Sub CurveChart_Click(sender As Object, e As MouseEventArgs) Handles CurveChart.Click
         ' Only procedures 0 and 3 lock the cursor and draw the crosshair.
-        If Frm_Procedure = 0 OrElse Frm_Procedure = 3 Then
+        If Frm_Procedure = objFrmProcedure.Solved OrElse Frm_Procedure = objFrmProcedure.Insert Then
             CBxFixed.Checked = True
             ' The loop runs backwards so RemoveAt does not shift indices that are still to be
             ' visited.
