@@ -383,7 +383,7 @@ ORDER BY CurveNumber ASC, ValorX ASC"
         Return rslt
 
     End Function
-    Public Function GeManta() As DataTable
+    Public Function GetManta() As DataTable
 
         Dim rslt As New DataTable
 

@@ -356,7 +356,7 @@ Partial Public Class FRMcurve
                 MessageBox.Show(tmp_ObjectLookUp.GetText(27, Variables.LanguageReports), "Northwind Air", MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
             End If
 
-            Dim Manta_DT As DataTable = tmp_ClassFRM.GeManta
+            Dim Manta_DT As DataTable = tmp_ClassFRM.GetManta
 
             With CBmanta
                 .DataSource = Manta_DT

@@ -46,7 +46,7 @@ Partial Public Class FRMselection
     ''' <summary>
     ''' Starts at -1, the usual DataGridView index for no selected row.
     ''' </summary>
-    Private Property frm_IndewSelectedRow As Integer = -1
+    Private Property frm_IndexSelectedRow As Integer = -1
 
 #End Region
 

@@ -100,11 +100,11 @@ Partial Public Class FRMselection
                 tb.Text = Nothing
             Next
 
-        ElseIf frm_IndewSelectedRow <> DGVresult.SelectedRows(0).Index Then 'only change the index if the selectedIndex is different
+        ElseIf frm_IndexSelectedRow <> DGVresult.SelectedRows(0).Index Then 'only change the index if the selectedIndex is different
 
             ' A repeat click on the row that is already selected falls through, so the fields and
             ' dictionaries are refilled only when the row index changes.
-            frm_IndewSelectedRow = DGVresult.SelectedRows(0).Index
+            frm_IndexSelectedRow = DGVresult.SelectedRows(0).Index
 
             ' Rows sold with a fixed motor lock the motor options.
             GBgeneral.Enabled = Not DGVresult.CurrentRow.Cells("Fixo_Motor").Value

@@ -49,7 +49,7 @@ Partial Public Class FRMselection
         ' The handler is detached while the grid is rebound, so replacing the data source raises
         ' no SelectionChanged for old or new rows. A value of -1 marks that no row is chosen.
         RemoveHandler DGVresult.SelectionChanged, AddressOf DGVresult_SelectionChanged
-        frm_IndewSelectedRow = -1
+        frm_IndexSelectedRow = -1
 
         ' This passes True when the call comes from BTrotation or from the "AFRW" button built in
         ' BTrotation_Click, and False for any other sender.

@@ -18,7 +18,7 @@ Partial Public Class FRMselection
 
         ' Reset before the selection check, so it is cleared even when no row is selected and the
         ' method exits.
-        frm_IndewSelectedRow = -1
+        frm_IndexSelectedRow = -1
 
         ' With no selected row the modification dialog is never opened and the fields keep their
         ' values.

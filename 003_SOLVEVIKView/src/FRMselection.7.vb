@@ -266,7 +266,7 @@ Partial Public Class FRMselection
                     My.Settings.H = TB_H.Text
 
                     ' Save here also persists the t, Pb and H values just assigned.
-                    SevaDefaultSettings()
+                    SaveDefaultSettings()
                     ' define o resultado como dialogresult
                     Me.DialogResult = Windows.Forms.DialogResult.No
                 End If
@@ -283,7 +283,7 @@ Partial Public Class FRMselection
     ''' <summary>
     ''' Called on every export and on close, so R and Ro always start from these values.
     ''' </summary>
-    Private Sub SevaDefaultSettings()
+    Private Sub SaveDefaultSettings()
         My.Settings.R = 287.04
         My.Settings.Ro = 0
         My.Settings.Save()
@@ -321,7 +321,7 @@ Partial Public Class FRMselection
         Catch ex As Exception
             ' se ocorrer algum erro então segue em frente
         End Try
-        SevaDefaultSettings()
+        SaveDefaultSettings()
     End Sub
 
     ' FRM SIZE
