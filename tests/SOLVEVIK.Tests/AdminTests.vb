@@ -123,7 +123,7 @@ Public Class AdminTests
         End Try
     End Sub
 
-    '--- Job 7: edit the selected result
+    '--- Edit the selected result
 
     <Fact>
     Public Sub Edit_BringsTheSavedValuesBackToTheSelection()
@@ -153,7 +153,7 @@ Public Class AdminTests
         Assert.StartsWith("RLD-Q 355", Txt(f, "TBinfo_FanDesc"))
     End Sub
 
-    '--- Job 23: torque check
+    '--- Torque check
 
     <Fact>
     Public Sub Torque_ChecksDirectAndBeltDriveForTheSelectedFan()
@@ -209,7 +209,7 @@ Public Class AdminTests
         Next
     End Sub
 
-    '--- Job 25: test / production curves
+    '--- Test / production curves
 
     <Fact>
     Public Sub TestMode_IsSwitchedAndHidesEditAndExport()

@@ -3,8 +3,8 @@ Imports SOLVEVIK.View
 Imports Xunit
 
 ''' <summary>
-''' A calling program's use of CLSopenAllObjects: ExecuteSelection without a window (job 11) and
-''' InitializeSelection with the selection dialog returning through BTexportDLL (job 10).
+''' A calling program's use of CLSopenAllObjects: ExecuteSelection without a window and
+''' InitializeSelection with the selection dialog returning through BTexportDLL.
 ''' </summary>
 <Collection("Catalogue")>
 Public Class CallerTests

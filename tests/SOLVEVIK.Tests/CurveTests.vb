@@ -121,7 +121,7 @@ Public Class CurveTests
         Return Cursor.Position.X
     End Function
 
-    ''' <summary>Job 3, TipoCalculo 0: curves, work point on HT, info boxes, readouts, crosshair and its clearing.</summary>
+    ''' <summary>TipoCalculo 0: curves, work point on HT, info boxes, readouts, crosshair and its clearing.</summary>
     <Fact>
     Public Sub Curve_Type0_WorkPointReadoutsAndCrosshair()
         Dim f = Selection("RLD-Q", "3000", "35")
@@ -172,7 +172,7 @@ Public Class CurveTests
         End Sub)
     End Sub
 
-    ''' <summary>Job 3: throw curves (1), jet-throw curves and Rjet readout (2), AFRW curve (3).</summary>
+    ''' <summary>Throw curves (1), jet-throw curves and Rjet readout (2), AFRW curve (3).</summary>
     <Theory>
     <InlineData("CMW", "3000", "0", 1)>
     <InlineData("JTF", "3000", "0", 2)>
@@ -215,7 +215,7 @@ Public Class CurveTests
         Return Convert.ToDouble(c.DGVattenuationDistance.Rows.Cast(Of DataGridViewRow).First(Function(r) CDbl(r.Cells("Distance").Value) = distance).Cells("SoundPressure").Value)
     End Function
 
-    ''' <summary>Job 4: octave sound power, the C scale's +3 dB, attenuation over distance, grid clicks and the blanket.</summary>
+    ''' <summary>Octave sound power, the C scale's +3 dB, attenuation over distance, grid clicks and the blanket.</summary>
     <Fact>
     Public Sub Noise_SpectraScalesDistanceAndBlanket()
         Dim f = Selection("CBX-A", "3000", "35")
@@ -256,7 +256,7 @@ Public Class CurveTests
         End Sub)
     End Sub
 
-    ''' <summary>Job 5: BTaten (granted to the user) switches the blanket attenuation on and off again.</summary>
+    ''' <summary>BTaten (granted to the user) switches the blanket attenuation on and off again.</summary>
     <Fact>
     Public Sub Aten_TogglesBlanket()
         Dim f = Selection("CBX-A", "3000", "35")
@@ -295,7 +295,7 @@ Public Class CurveTests
     End Sub
 
     ''' <summary>
-    ''' Job 6: without a printer message 28; with the "PDF" queue the sheet of each mode lands in
+    ''' Without a printer message 28; with the "PDF" queue the sheet of each mode lands in
     ''' ~/PDF with its title, captions and values on the A4 page (pdftotext reads the page only).
     ''' </summary>
     <Fact>

@@ -6,7 +6,7 @@ Imports SOLVEVIK.View
 Imports Xunit
 
 ''' <summary>
-''' The exports (jobs.md 8, 9, 12): the selection to Excel, the proposal return file and the fan
+''' The exports: the selection to Excel, the proposal return file and the fan
 ''' curve to Excel, each started from the button or menu item the user clicks. The Excel stand-in
 ''' writes ~/SOLVEVIK_Excel/&lt;time&gt;.txt each time Excel is shown; the proposal files lie in
 ''' Variables.Proposta_FileAddress.
@@ -61,7 +61,7 @@ Public Class ExportTests
         Return f
     End Function
 
-    ' ---------------------------------------------------------------- job 8: selection to Excel
+    ' ---------------------------------------------------------------- selection to Excel
 
     <Fact>
     Public Sub ExportExcel_WritesSelectionLabelsAndValues()
@@ -114,7 +114,7 @@ Public Class ExportTests
         End Using
     End Sub
 
-    ' ---------------------------------------------------------------- job 9: proposal return file
+    ' ---------------------------------------------------------------- proposal return file
 
     <Fact>
     Public Sub ExportTotus_WritesReturnFile()
@@ -165,7 +165,7 @@ Public Class ExportTests
         Assert.Equal(0L, New FileInfo(Answer).Length)
     End Sub
 
-    ' ---------------------------------------------------------------- job 12: curve to Excel
+    ' ---------------------------------------------------------------- curve to Excel
 
     Private Shared Sub Choose(f As Form, fanType As String, serie As String, arrangement As String, size As String, rotation As String)
         Pick(Find(Of ComboBox)(f, "CBfanType"), fanType)

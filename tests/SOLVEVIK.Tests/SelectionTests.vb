@@ -99,7 +99,7 @@ Public Class SelectionTests
         Return SelReaderSQLite.SelDataTable(cmd).Rows.Cast(Of DataRow).Select(Function(r) r(0).ToString).ToList
     End Function
 
-    ' ---- Job 1: a series of each TipoCalculo, then the row pick ----
+    ' ---- A series of each TipoCalculo, then the row pick ----
 
     <Theory>
     <InlineData("RLD-Q", "3", "3000", "35.088", 1, "280,315,355,400")>
@@ -178,7 +178,7 @@ Public Class SelectionTests
         Assert.Equal("248.5", C(Of TextBox)("TB_R").Text)
     End Sub
 
-    ' ---- Job 2: re-rate at another speed ----
+    ' ---- Re-rate at another speed ----
 
     <Fact>
     Public Sub Rotation_FanLaws_RecalculatesAtScaledDuty()
@@ -209,7 +209,7 @@ Public Class SelectionTests
         Assert.Equal(1750D, Convert.ToDecimal(Row("500").Cells("RPMref").Value))
     End Sub
 
-    ' ---- Job 18: limits ----
+    ' ---- Limits ----
 
     <Fact>
     Public Sub Limits_SavedFromDialog_DriveProcedures2And3()
@@ -258,7 +258,7 @@ Public Class SelectionTests
         Assert.Equal(5, Grid.Rows.Count)
     End Sub
 
-    ' ---- Jobs 19 and 20 ----
+    ' ---- Program information and clear all ----
 
     <Fact>
     Public Sub ProgramInfo_ShowsPrgInfo()
