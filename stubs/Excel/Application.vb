@@ -1,5 +1,5 @@
 ' Stand-in for Excel.Application (spreadsheet automation), reached only by the late-bound
-' CreateObject("Excel.Application") calls in FRMselection.6.vb and FRMexportCurve.vb. It keeps
+' CreateObject("Excel.Application") calls in FRMselection.EditExport.vb and FRMexportCurve.vb. It keeps
 ' what they write (Workbooks.Add, Worksheets(1), Cells, Range(..).Value2, Value, Font.Bold,
 ' Interior.ColorIndex) and, when Visible is set True, writes every sheet as tab-separated text to
 ' <Personal folder>/SOLVEVIK_Excel/<yyyyMMdd_HHmmss_fff>.txt; FilePath names the file written.
