@@ -3,7 +3,7 @@
 # Needs a display: under no X server run it as  xvfb-run -a bash scripts/start.sh
 set -euo pipefail
 root="$(cd "$(dirname "$0")/.." && pwd)"
-exe="$root/003_SOLVEVIKView/src/bin/Debug/SOLVEVIKView.exe"
+exe="$root/SOLVEVIK.View/bin/Debug/SOLVEVIKView.exe"
 maker="$root/db/MakeDb/bin/Debug/MakeDb.exe"
 [ -f "$exe" ] && [ -f "$maker" ] || dotnet build "$root/SOLVEVIK.sln" -nologo -v q
 mkdir -p "$root/run"
