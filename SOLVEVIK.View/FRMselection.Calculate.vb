@@ -349,9 +349,8 @@ Partial Public Class FRMselection
         '#Validar TextBox para Digitacao somente de numeros
         Dim is_setValue As Int16
         Select Case (IsNumeric(is_set) AndAlso Int16.TryParse(is_set, is_setValue))
-            ' Convert.ToInt16 below needs a whole number no larger than 32767. IsNumeric also
-            ' accepts decimals such as 1450.5, which Convert.ToInt16 rejects with a
-            ' FormatException.
+            ' Convert.ToInt16 below needs a whole number no larger than 32767, so a speed that
+            ' IsNumeric accepts but Int16.TryParse does not, such as 1450.5, is ignored.
             Case True
 
                 If Convert.ToInt16(Split(CBserieLine.SelectedValue, "|")(1)) = 3 Then
