@@ -139,9 +139,9 @@ Partial Public Class FRMselection
         ' frm_DLL starts False, so this button stays hidden unless it is set before Load runs.
         BTexportDLL.Visible = frm_DLL
 
-        ' Only users whose USERDOMAIN matches this name get the extra menus and buttons. ToUpper
-        ' makes the match case-insensitive.
-        If Environment.GetEnvironmentVariable("USERDOMAIN").ToUpper = "TALVILIO" Then
+        ' Only users whose USERDOMAIN matches this name get the extra menus and buttons. UCase
+        ' makes the match case-insensitive, and an unset USERDOMAIN matches nothing.
+        If UCase(Environment.GetEnvironmentVariable("USERDOMAIN")) = "TALVILIO" Then
 
             For Each dr As DataRow In tmp_ClassFRM.GetTSMI().Rows
 

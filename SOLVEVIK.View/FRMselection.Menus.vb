@@ -450,7 +450,7 @@ Partial Public Class FRMselection
             Me.BTexportDLL.Visible = Me.frm_DLL
             ' Outside the matching user domain, the edit and export buttons keep their designer
             ' visibility.
-            If Environment.GetEnvironmentVariable("USERDOMAIN").ToUpper = "TALVILIO" Then
+            If UCase(Environment.GetEnvironmentVariable("USERDOMAIN")) = "TALVILIO" Then
                 Me.BTedit.Visible = True
                 Me.BTexportTOTUS.Visible = True
             End If

@@ -106,6 +106,10 @@ Public Class AdminTests
         Dim domain = Environment.GetEnvironmentVariable("USERDOMAIN")
         Dim user = Environment.GetEnvironmentVariable("UserName")
         Try
+            ' Unset, as outside a Windows logon: the form still loads.
+            Environment.SetEnvironmentVariable("USERDOMAIN", Nothing)
+            Assert.False(Item(Selection(), "TSDDBmaintenance").Visible)
+            frm.Dispose()
             Environment.SetEnvironmentVariable("USERDOMAIN", "ELSEWHERE")
             Dim f = Selection()
             Assert.False(Item(f, "TSDDBmaintenance").Visible)
