@@ -20,8 +20,8 @@ Public Structure STRvalControlNumeric
     End Function
 
     ''' <summary>
-    ''' Also blocks values at or below tmp_RefValue: with reference "5", typing "5" is blocked and
-    ''' "6" passes.
+    ''' Also blocks a value that more typing can no longer lift above tmp_RefValue: with reference
+    ''' "5", "4." is blocked, while "1" passes on its way to "10".
     ''' </summary>
     Public Shared Function ControlValueDoubleH(tmp_e As Object,
                                                tmp_Value As String,
@@ -31,8 +31,8 @@ Public Structure STRvalControlNumeric
             ControlValueDoubleH = False
         ElseIf Not Char.IsDigit(tmp_e.KeyChar) AndAlso Not Char.IsControl(tmp_e.KeyChar) AndAlso Not Char.IsPunctuation(tmp_e.KeyChar) OrElse _
             (IsNumeric(Replace(tmp_Value & tmp_e.KeyChar, ".", ",")) = False OrElse _
-            IsNumeric(tmp_Value & tmp_e.KeyChar) And _
-            Convert.ToDouble(tmp_Value & tmp_e.KeyChar) <= Convert.ToDouble(tmp_RefValue)) Then
+            IsNumeric(tmp_Value & tmp_e.KeyChar) And InStr(tmp_Value & tmp_e.KeyChar, ".") > 0 AndAlso _
+            Int(Convert.ToDouble(tmp_Value & tmp_e.KeyChar)) + 1 <= Convert.ToDouble(tmp_RefValue)) Then
             ControlValueDoubleH = True
         Else
             ControlValueDoubleH = False

@@ -176,6 +176,15 @@ Public Class SelectionTests
         Leave(C(Of TextBox)("TB_Ro"), "1.2")
         ' R back from density at 700 mmHg and 40 °C
         Assert.Equal("248.5", C(Of TextBox)("TB_R").Text)
+        ' Typed key by key through the boxes' filter, a value under 1 gets in.
+        Dim hs = C(Of TextBox)("TB_hs")
+        hs.Text = ""
+        For Each key In "0.5"
+            Dim press As New KeyPressEventArgs(key)
+            hs.GetType.GetMethod("OnKeyPress", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(hs, {press})
+            If Not press.Handled Then hs.Text &= key
+        Next
+        Assert.Equal("0.5", hs.Text)
     End Sub
 
     ' ---- Re-rate at another speed ----
