@@ -44,10 +44,10 @@ Partial Public Class FRMlanguage
 
         ' Every control in GBinitial is cast to RadioButton and must carry a Tag string.
         For Each tmpRadioButton In GBinitial.Controls
-            ' IIf evaluates both arguments, so Language and LanguageReports must both be
-            ' non-Nothing. Any type other than "APP", including an unset one, is matched against
-            ' LanguageReports.
-            If tmpRadioButton.Tag.ToUpper = IIf(Cls_LanguageType = "APP", Values.Variables.Language.ToUpper, Values.Variables.LanguageReports.ToUpper) Then
+            ' IIf evaluates both arguments, and UCase takes Language or LanguageReports as Nothing
+            ' too (a save with none checked leaves it so). Any type other than "APP", including an
+            ' unset one, is matched against LanguageReports.
+            If tmpRadioButton.Tag.ToUpper = IIf(Cls_LanguageType = "APP", UCase(Values.Variables.Language), UCase(Values.Variables.LanguageReports)) Then
                 tmpRadioButton.Checked = True
                 Exit Sub
             Else

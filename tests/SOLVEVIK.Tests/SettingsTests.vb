@@ -90,6 +90,16 @@ Public Class SettingsTests
         Using frm As New FRMselection
             Assert.Equal("Pressão barométrica", Find(Of Label)(frm, "LBpressure").Text)
         End Using
+
+        ' A stored reports language that the dialog does not offer, saved with none checked,
+        ' then the dialog opened again.
+        Variables.LanguageReports = "DEU"
+        For Each round In {1, 2}
+            FromMenu("TSMreportsLanguage", Sub(d)
+                                               Click(d, "BTedit")
+                                               Click(d, "BTSave")
+                                           End Sub)
+        Next
     End Sub
 
     <Fact>
