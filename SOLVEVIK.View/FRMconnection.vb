@@ -68,7 +68,7 @@ Public Class FRMconnection
         ' Click runs after Checked has toggled, so only checking fills in the path. Unchecking
         ' keeps the text.
         If CbDefaultConnection.Checked Then
-            TBSQLITEconnection.Text = "Data Source=C:\Program Files\Example Software\Vortex 4.0 installer\SOLVEVIK_DB.db; Version=3;"
+            TBSQLITEconnection.Text = "Data Source=" & IO.Path.Combine(Application.StartupPath, "SOLVEVIK_DB.db") & "; Version=3;"
         End If
     End Sub
 
@@ -80,10 +80,10 @@ Public Class FRMconnection
     Private Sub BTSQLITEsave_Click(ByVal sender As Object, ByVal e As EventArgs) Handles BTSQLITEsave.Click
         Dim tmp_conec As New [Module].CLSconnection
 
-        ' When checked, the box content is ignored and the fixed path is saved.
+        ' When checked, the box content is ignored and the catalogue in the program's folder is saved.
         If CbDefaultConnection.Checked Then
-            If tmp_conec.ChangeTXT(New Dictionary(Of String, String) From {{"SQLite connection string", "Data Source=C:\Program Files\Example Software\Vortex 4.0 installer\SOLVEVIK_DB.db; Version=3;"}}) Then
-                Values.Variables.CONSQLite = "Data Source=C:\Program Files\Example Software\Vortex 4.0 installer\SOLVEVIK_DB.db; Version=3;;Password = SOLVEVIK_Catalogue_2026"
+            If tmp_conec.ChangeTXT(New Dictionary(Of String, String) From {{"SQLite connection string", "Data Source=" & IO.Path.Combine(Application.StartupPath, "SOLVEVIK_DB.db") & "; Version=3;"}}) Then
+                Values.Variables.CONSQLite = "Data Source=" & IO.Path.Combine(Application.StartupPath, "SOLVEVIK_DB.db") & "; Version=3;;Password = SOLVEVIK_Catalogue_2026"
             End If
             tmp_conec.ChangeTXT(New Dictionary(Of String, String) From {{"SQLite use default connection", "1"}})
             Values.Variables.CONSQLiteUseDefaultConnection = True

@@ -162,7 +162,7 @@ Public Class SettingsTests
                                          Click(d, "BTSQLITEexample")
                                          Assert.Equal("Data Source=C:\SOLVEVIK\SOLVEVIK_DB.db; Version=3;", tb.Text)
                                          Raise(cb, "OnClick")
-                                         Assert.Equal("Data Source=C:\Program Files\Example Software\Vortex 4.0 installer\SOLVEVIK_DB.db; Version=3;", tb.Text)
+                                         Assert.Equal("Data Source=" & Path.Combine(Application.StartupPath, "SOLVEVIK_DB.db") & "; Version=3;", tb.Text)
                                          Click(d, "BTSQLITEsave")
                                          Assert.Equal("1", Value("SQLite use default connection"))
                                          Click(d, "BTSQLITEedit")
